@@ -1,0 +1,65 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_Clear_Results As System.Windows.Forms.Button
+    Friend WithEvents Label_Header_Source_Line As System.Windows.Forms.Label
+    Friend WithEvents Label_Header_Source_File As System.Windows.Forms.Label
+    Friend WithEvents Button_Untick_All_DataGridView_Results As System.Windows.Forms.Button
+    Friend WithEvents Button_Tick_All_DataGridView_Results As System.Windows.Forms.Button
+    Friend WithEvents Button_File As System.Windows.Forms.Button
+    Friend WithEvents Button_Refresh_Listbox_Grid As System.Windows.Forms.Button
+    Friend WithEvents TextBox_Pasted_Data As System.Windows.Forms.TextBox
+    Friend WithEvents Button_Paste_Clip_Board_To_Listbox_Grid As System.Windows.Forms.Button
+    Friend WithEvents Button_Search_Within_Clip_Board As System.Windows.Forms.Button
+    Friend WithEvents Button_Copy_Results_To_Clipboard As System.Windows.Forms.Button
+    Friend WithEvents TextBox_Working As System.Windows.Forms.TextBox
+    Friend WithEvents Button_Refresh As System.Windows.Forms.Button
+    Friend WithEvents Button_Copy_Listbox_Grid_To_Clipboard As System.Windows.Forms.Button
+    Friend WithEvents Button_View_Highlighted_File As System.Windows.Forms.Button
+    Friend WithEvents GroupBox_Filter_TrimPad As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox_Remove_Duplicates As System.Windows.Forms.CheckBox
+    Friend WithEvents ComboBox_Compare_Where As System.Windows.Forms.ComboBox
+    Friend WithEvents CheckBox_Compare_Where As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_Compare_Where_Value As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_Change_To As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox_Change_To As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Remove_Non_Matches As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Convert_To_ISBN13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Convert_To_ISBN10 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Remove_Non_Numeric_Chars As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Multi_Space As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox_Display_Options As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBox_Blanks_NA As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents Label_Directory_Name As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Directory_Name As System.Windows.Forms.TextBox
+    Friend WithEvents Label_File_To_Use_For_Renaming As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Rename_File_To_Use As System.Windows.Forms.TextBox
+    Friend WithEvents NumericUpDown_To_File_Name_Suffix_Col As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_To_File_Name_Col As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_From_File_Name_Suffix_Col As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown_From_File_Name_Col As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Button_Preview_Rename As System.Windows.Forms.Button
+    Friend WithEvents Label_Rename_Split_Char As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Rename_Split_Char As System.Windows.Forms.TextBox
+    Friend WithEvents Label_To_File_Name_Suffix As System.Windows.Forms.Label
+    Friend WithEvents Label_To_File_Name_Prefix As System.Windows.Forms.Label
+    Friend WithEvents Label3_From_File_Name_Suffix As System.Windows.Forms.Label
+    Friend WithEvents Label_From_File_Name_Prefix As System.Windows.Forms.Label
+    Friend WithEvents ListBox_Rename_Files As System.Windows.Forms.ListBox
+    Friend WithEvents TextBox_Working_Renaming As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox_Rename As System.Windows.Forms.GroupBox
+    Friend WithEvents Button_Rename_Files As System.Windows.Forms.Button
+    Friend WithEvents Button_Remove_Non_Numeric As System.Windows.Forms.Button
+    Friend WithEvents Button_Preview_Rmove_Non_Numeric As System.Windows.Forms.Button
+    Friend WithEvents GroupBox_Remove_Non_Numeric_Text_From_File_Names As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_Rename_File_Types As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Rename_File_Suffix_Types As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label_Rename_To_Files_Suffix_Types As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Rename_To_File_Suffix_Types As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Rename_From_File_Suffix_Types As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Rename_From_File_Suffix_Types As System.Windows.Forms.TextBox
+    Friend WithEvents Button_Change_File_Suffix_Types As System.Windows.Forms.Button
+
+End Class
