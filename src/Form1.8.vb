@@ -63,7 +63,7 @@ Partial Public Class Form1
                 If v_LineCount > 0 Then
                     For v_LineNumber = 0 To v_LineCount - 1
                         ' Only the text before the first carriage return of each item is written.
-                        v_LineContent = Split(ListBox_Results.Items(v_LineNumber), Chr(13))
+                        v_LineContent = Strings.Split(ListBox_Results.Items(v_LineNumber), Chr(13))
                         ' A line break goes before every item except the first, so the file has no
                         ' trailing newline. An empty item adds one break, so items "a", "", "b"
                         ' give three lines with a blank in the middle.
