@@ -653,7 +653,7 @@ Partial Public Class Form1
     Private Sub Clear_Rec_End_Click()
         DeleteDropDownItem(ComboBox_End_Of_Record)
     End Sub
-    Private Sub Button_Clear_MatchList_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button_Clear_MatchList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button_Clear_MatchList.Click
         If gv_macro_record = True Then
             Macro_Output_Button("Clear_MatchList_Click")
         End If

@@ -650,6 +650,11 @@ Partial Public Class Form1
 
     End Sub
 
+    Private Sub ComboBox_Compare_Where_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox_Compare_Where.SelectedIndexChanged
+        ' Replace needs the change-to text, so choosing it ticks Change to.
+        If ComboBox_Compare_Where.SelectedItem = "Replace" Then CheckBox_Change_To.Checked = True
+    End Sub
+
     Private Sub CheckBox_Remove_Non_Numeric_Chars_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_Remove_Non_Numeric_Chars.CheckedChanged
         If CheckBox_Remove_Non_Numeric_Chars.Checked = True Then
             CheckBox_Remove_Duplicates.Checked = False

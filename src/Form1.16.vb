@@ -196,10 +196,10 @@ Partial Public Class Form1
             Working_RenamingOff()
         End If
     End Sub
-    Private Sub Button_Trim_File_Name_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_Trim_File_Name_Click(sender As System.Object, e As System.EventArgs) Handles Button_Trim_File_Name.Click
         Trim_File_Name_Click("True")
     End Sub
-    Private Sub Button_Preview_Trim_File_Name_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_Preview_Trim_File_Name_Click(sender As System.Object, e As System.EventArgs) Handles Button_Preview_Trim_File_Name.Click
         Trim_File_Name_Click("False")
     End Sub
     Private Sub Trim_File_Name_Click(v_Rename As Boolean)

@@ -347,7 +347,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub CheckBox_Filter_Pad_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox_Filter_Pad_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_Filter_Pad.CheckedChanged
         If CheckBox_Filter_Pad.Checked = True Then
             ' The trim box is cleared before the shared controls are shown, so its hiding branch
             ' cannot leave them hidden.

@@ -547,7 +547,7 @@ Partial Public Class Form1
     End Function
 
 
-    Private Sub CheckBox_Append_Left_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox_Append_Left_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox_Append_Left.CheckedChanged
         If CheckBox_Append_Left.Checked Then
             Me.TextBox_Append_Left.Visible = True
         Else

@@ -30,7 +30,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub CheckBox_Append_Right_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Append_Right_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Append_Right.CheckedChanged
 
         If CheckBox_Append_Right.Checked Then TextBox_Append_Right.Visible = True Else TextBox_Append_Right.Visible = False
 
@@ -39,7 +39,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The click is recorded before it runs, so macro playback replays the same step.
     ''' </summary>
-    Private Sub Button_FTP_Connect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_FTP_Connect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_FTP_Connect.Click
 
         If gv_macro_record Then Macro_Output_Button("FTP_Connect_Click")
         FTP_Connect_Click()
@@ -550,7 +550,7 @@ Partial Public Class Form1
 
     End Function
 
-    Private Sub Button_FTP_Add_To_List_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_FTP_Add_To_List_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_FTP_Add_To_List.Click
 
         Dim v_InputFileName As String
         Dim v_data_direction As String
@@ -585,7 +585,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub CheckBox_FTP_Use_List_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_FTP_Use_List_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_FTP_Use_List.CheckedChanged
 
         If CheckBox_FTP_Use_List.Checked Then
 
@@ -601,7 +601,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button_Download_Test_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Download_Test_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Download_Test.Click
 
 
 
@@ -611,7 +611,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ListBox_FTP_Message_Options_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox_FTP_Message_Options_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox_FTP_Message_Options.SelectedIndexChanged
 
         Dim selstart As Integer
 

@@ -148,7 +148,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub CheckBox_Display_Found_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Display_Found_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Display_Found.CheckedChanged
 
         ' Showing only the found item clears the other display columns.
         If CheckBox_Display_Found.Checked Then
@@ -160,7 +160,7 @@ Partial Public Class Form1
         End If
 
     End Sub
-    Private Sub ListBox_Email_Message_Options_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox_Email_Message_Options_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox_Email_Message_Options.SelectedIndexChanged
 
         ' The caret target is worked out before the insert, so the caret lands just after the
         ' inserted text.

@@ -297,7 +297,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox_Source_File_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox_Source_File_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Source_File.SelectedIndexChanged
 
         ' Only the last three characters are compared, upper-cased, so "a.zip" and "A.ZIP" both
         ' show the button. The copy box must also be checked.

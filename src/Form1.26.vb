@@ -319,7 +319,7 @@ Partial Public Class Form1
         v_RecordStartLen = Len(v_RecordStart)
 
     End Sub
-    Private Sub NumericUpDown_LinesToDisplay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NumericUpDown_LinesToDisplay_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown_LinesToDisplay.ValueChanged
 
         Button_Copy_Listbox_Grid_To_Clipboard.Text = "&Copy " & NumericUpDown_LinesToDisplay.Value & " lines to clipboard"
 
@@ -353,7 +353,7 @@ Partial Public Class Form1
     ''' This sends one test message with the settings currently on screen, not the saved ones.
     ''' Nothing is sent when the recipient box is empty.
     ''' </summary>
-    Private Sub Button_Settings_Email_Test_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Settings_Email_Test_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Settings_Email_Test.Click
 
         Dim v_Email As System.Net.Mail.MailMessage = New System.Net.Mail.MailMessage
         Dim SMTP As New System.Net.Mail.SmtpClient()
@@ -404,7 +404,7 @@ Partial Public Class Form1
     ''' by one random filler, then 4 more random characters. For example, "ab" becomes RRRR f X h Y
     ''' RRRR, which is 12 characters.
     ''' </summary>
-    Private Sub Button_Settings_Email_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Settings_Email_Save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Settings_Email_Save.Click
 
         Dim v_RegistryKey As Microsoft.Win32.RegistryKey
 
@@ -560,7 +560,7 @@ Partial Public Class Form1
         End Try
 
     End Sub
-    Private Sub CheckBox_Settings_Email_Hide_Password_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox_Settings_Email_Hide_Password_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Settings_Email_Hide_Password.CheckedChanged
 
         If CheckBox_Settings_Email_Hide_Password.Checked = False Then
             ' An empty mask character shows the password in plain text.
@@ -576,7 +576,7 @@ Partial Public Class Form1
         GoToWebSite()
 
     End Sub
-    Private Sub Button_MediaFire_Download_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_MediaFire_Download_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_MediaFire_Download.Click
 
         GoToWebSite()
 
@@ -698,7 +698,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox_Source_File_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComboBox_Source_File_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComboBox_Source_File.MouseClick
 
         Dim v_FileName As String
 
@@ -712,7 +712,7 @@ Partial Public Class Form1
         gv_LastMouseClick = System.DateTime.Now
 
     End Sub
-    Private Sub ComboBox_Required_Associated_File_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComboBox_Required_Associated_File_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComboBox_Required_Associated_File.MouseClick
 
         Dim v_FileName As String
 
@@ -740,7 +740,7 @@ Partial Public Class Form1
         gv_LastMouseClick = System.DateTime.Now
 
     End Sub
-    Private Sub ComboBox_Copy_FTP_File_To_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComboBox_Copy_FTP_File_To_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComboBox_Copy_FTP_File_To.MouseClick
 
         Dim v_FileName As String
 
@@ -774,7 +774,7 @@ Partial Public Class Form1
         gv_LastMouseClick = System.DateTime.Now
 
     End Sub
-    Private Sub ComboBox_FTP_File_List_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComboBox_FTP_File_List_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComboBox_FTP_File_List.MouseClick
 
         Dim v_FileName As String
 
@@ -788,7 +788,7 @@ Partial Public Class Form1
         gv_LastMouseClick = System.DateTime.Now
 
     End Sub
-    Private Sub ComboBox_FTP_Output_to_file_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub ComboBox_FTP_Output_to_file_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ComboBox_FTP_Output_to_file.MouseClick
 
         Dim v_FileName As String
 
@@ -802,7 +802,7 @@ Partial Public Class Form1
         gv_LastMouseClick = System.DateTime.Now
 
     End Sub
-    Private Sub Button_File_Sort_Results_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_File_Sort_Results_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_File_Sort_Results.Click
 
         ' The action is recorded before it runs, so it is recorded even if it then fails.
         If gv_macro_record = True Then
@@ -838,7 +838,7 @@ Partial Public Class Form1
         SearchingOff()
 
     End Sub
-    Private Sub Button_Filter_Sort_Grid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_Filter_Sort_Grid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Filter_Sort_Grid.Click
 
         If gv_macro_record = True Then
             Macro_Output_Button("Filter_Sort_Grid_Click")
@@ -901,7 +901,7 @@ Partial Public Class Form1
         End Try
 
     End Sub
-    Private Sub Button_File_Sort_By_Date_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button_File_Sort_By_Date_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_File_Sort_By_Date.Click
 
         If gv_macro_record = True Then
             Macro_Output_Button("File_Sort_By_Date_Click")

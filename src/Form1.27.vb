@@ -407,7 +407,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button_Edit_RunChecks_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button_Edit_RunChecks_Click(sender As System.Object, e As System.EventArgs) Handles Button_Edit_RunChecks.Click
         ' Empty text is not added to the drop-down list.
         If ComboBox_Edit_FileToSearch.Text <> "" Then
             AddDropDownItem(ComboBox_Edit_FileToSearch)

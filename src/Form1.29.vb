@@ -55,7 +55,7 @@ Partial Public Class Form1 'Combined with the other listed components
 
 #Region "Licence details"
 
-    Private Sub PictureBox_PelriLioLogo_Click(sender As Object, e As EventArgs)
+    Private Sub PictureBox_PelriLioLogo_Click(sender As Object, e As EventArgs) Handles PictureBox_PelriLioLogo.Click
         Try
             Call GoToWebSite()
         Catch ex As Exception
@@ -88,7 +88,7 @@ Partial Public Class Form1 'Combined with the other listed components
     End Sub
 
 
-    Private Sub Button_Settings_Authorise_Click(sender As Object, e As EventArgs)
+    Private Sub Button_Settings_Authorise_Click(sender As Object, e As EventArgs) Handles Button_Settings_Authorise.Click
 
         Call SaveLicenceKey()
 
@@ -548,7 +548,7 @@ Partial Public Class Form1 'Combined with the other listed components
 
     End Sub
 
-    Private Sub ComboBox_Edit_FileToSearch_MouseClick(sender As Object, e As EventArgs)
+    Private Sub ComboBox_Edit_FileToSearch_MouseClick(sender As Object, e As EventArgs) Handles ComboBox_Edit_FileToSearch.MouseClick
 
         Dim v_return As String
 

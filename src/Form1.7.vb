@@ -383,7 +383,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox_FTP_File_List_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_FTP_File_List_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_FTP_File_List.DragEnter
         ' Allows us to drag anywhere over the control
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All
@@ -393,7 +393,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub ComboBox_FTP_File_List_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_FTP_File_List_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_FTP_File_List.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             ' Only the first dropped file is used. Any further files in the same drop are ignored.
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
@@ -416,7 +416,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_FTP_Output_to_file_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_FTP_Output_to_file_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_FTP_Output_to_file.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All  ' (can be the combinations of copy, link, move!!)
         Else
@@ -424,7 +424,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_FTP_Output_to_file_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_FTP_Output_to_file_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_FTP_Output_to_file.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ComboBox_FTP_Output_to_file.Text = data(0)
@@ -461,7 +461,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Source_File_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Source_File_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Source_File.DragEnter
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All
@@ -470,7 +470,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Source_File_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Source_File_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Source_File.DragDrop
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
@@ -478,7 +478,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Required_Associated_File_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Required_Associated_File_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Required_Associated_File.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All
         Else
@@ -486,7 +486,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Required_Associated_File_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Required_Associated_File_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Required_Associated_File.DragDrop
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
@@ -513,7 +513,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Email_To_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Email_To_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Email_To.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All
         Else
@@ -521,7 +521,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Email_To_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Email_To_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Email_To.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ComboBox_Email_To.Text = data(0)
@@ -587,7 +587,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Copy_FTP_File_To_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Copy_FTP_File_To_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Copy_FTP_File_To.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All  ' (can be the combinations of copy, link, move!!)
         Else
@@ -595,7 +595,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Copy_FTP_File_To_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Copy_FTP_File_To_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Copy_FTP_File_To.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ComboBox_Copy_FTP_File_To.Text = data(0)
@@ -617,7 +617,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Edit_FileToSearch_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Edit_FileToSearch_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Edit_FileToSearch.DragEnter
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             e.Effect = DragDropEffects.All  ' (can be the combinations of copy, link, move!!)
         Else
@@ -625,7 +625,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub ComboBox_Edit_FileToSearch_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs)
+    Private Sub ComboBox_Edit_FileToSearch_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ComboBox_Edit_FileToSearch.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ComboBox_Edit_FileToSearch.Text = data(0)
