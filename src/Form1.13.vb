@@ -207,7 +207,7 @@ Partial Public Class Form1
             readStream = New StreamReader(File.OpenRead(v_file_in))
 
             Try
-                writeStream = New StreamWriter(File.OpenWrite(v_file_out))
+                writeStream = New StreamWriter(File.Create(v_file_out))
 
                 ' The old delimiter is the one recorded at the last import. The new one comes from
                 ' the current checkboxes, so the file can be re-delimited while dequoting.
@@ -458,7 +458,9 @@ Partial Public Class Form1
                     v_dgview_column.DataPropertyName = "Column" & v_count
                     v_dgview_column.Name = "Column" & v_count
                     DataGridView_Results.Columns.Add(v_dgview_column)
-                    ' Needs the grid to already have row 0; every column starts ticked.
+                    ' Row 0 is a real row (the grid adds no new-row line), so its ticks are kept
+                    ' as they are set; every column starts ticked.
+                    If DataGridView_Results.Rows.Count = 0 Then DataGridView_Results.Rows.Add()
                     DataGridView_Results.Rows.Item(0).Cells(v_count).Value = True
 
                     v_column_name = "Column " & v_count

@@ -199,6 +199,7 @@ Partial Class Form1
         '
         'DataGridView_Results
         '
+        Me.DataGridView_Results.AllowUserToAddRows = False
         Me.DataGridView_Results.AllowUserToDeleteRows = False
         Me.DataGridView_Results.AllowUserToOrderColumns = True
         Me.DataGridView_Results.AllowUserToResizeColumns = False
