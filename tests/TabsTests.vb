@@ -147,4 +147,153 @@ Public Class TabsTests
 
 #End Region
 
+#Region "File renaming tab"
+
+    Private Shared Function Names(ByVal folder As String) As String()
+        Return Directory.GetFiles(folder).Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x, StringComparer.Ordinal).ToArray()
+    End Function
+
+    Private Shared Function Renaming(ByVal f As Form1) As String()
+        Return Items(f.ListBox_Rename_Files).Skip(1).OrderBy(Function(x) x, StringComparer.Ordinal).ToArray()
+    End Function
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Rename_from_a_mapping_file_previews_renames_and_copies_the_list()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("rename")
+        Write(folder, "old1.txt", "1")
+        Write(folder, "old2.txt", "2")
+        f.TextBox_Rename_File_To_Use.Text = Write(NewFolder("rename-map"), "map.csv", "old1,new1,txt", "old2,new2,.txt", "gone,new3,txt")
+        f.TextBox_Directory_Name.Text = folder
+        Click(f.Button_Preview_Rename)
+        Assert.Equal({"Directory: " & folder & "\", "Rename: old1.txt    To: new1.txt", "Rename: old2.txt    To: new2.txt", "Rename: gone.txt    To: new3.txt"}, Items(f.ListBox_Rename_Files))
+        Assert.Equal({"map.csv", "old1.txt", "old2.txt"}.Skip(1), Names(folder))
+        Click(f.Button_Rename_Files)
+        Assert.Equal({"new1.txt", "new2.txt"}, Names(folder))
+        Assert.Equal("Renamed: old1.txt    To: new1.txt", Items(f.ListBox_Rename_Files)(1))
+        Assert.Equal("Failed: gone.txt    To: new3.txt", Items(f.ListBox_Rename_Files)(3))
+        Assert.StartsWith("Error ", Items(f.ListBox_Rename_Files)(4))
+        Click(f.Button_Renaming_Copy_To_Clipboard)
+        Assert.Equal(String.Join(Environment.NewLine, Items(f.ListBox_Rename_Files)), Clipboard.GetText())
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Change_suffix_types_renames_one_type_and_refuses_a_wildcard()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("suffix")
+        Write(folder, "a.txt", "a")
+        Write(folder, "b.txt", "b")
+        Write(folder, "c.log", "c")
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Rename_From_File_Suffix_Types.Text = "txt"
+        f.TextBox_Rename_To_File_Suffix_Types.Text = "bak"
+        Click(f.Button_Preview_Change_File_Suffix_Types)
+        Assert.Equal("*.txt", f.TextBox_Rename_From_File_Suffix_Types.Text)
+        Assert.Equal(".bak", f.TextBox_Rename_To_File_Suffix_Types.Text)
+        Assert.Equal({"Rename: a.txt    To: a.bak", "Rename: b.txt    To: b.bak"}, Renaming(f))
+        Assert.Equal({"a.txt", "b.txt", "c.log"}, Names(folder))
+        Click(f.Button_Change_File_Suffix_Types)
+        Assert.Equal({"Renamed: a.txt    To: a.bak", "Renamed: b.txt    To: b.bak"}, Renaming(f))
+        Assert.Equal({"a.bak", "b.bak", "c.log"}, Names(folder))
+        f.TextBox_Rename_From_File_Suffix_Types.Text = "log"
+        f.TextBox_Rename_To_File_Suffix_Types.Text = "*.*"
+        Click(f.Button_Change_File_Suffix_Types)
+        Assert.Equal({"a.bak", "b.bak", "c.log"}, Names(folder))
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Remove_non_numeric_keeps_the_digits_and_skips_names_without_or_with_only_digits()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("numeric")
+        For Each n In {"AB12.txt", "CD12.txt", "34.txt", "XY.txt", "Q5.log"}
+            Write(folder, n, n)
+        Next
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Rename_File_Suffix_Types.Text = "txt"
+        Click(f.Button_Preview_Rmove_Non_Numeric)
+        Assert.Equal({"Rename: AB12.txt    To: 12.TXT", "Rename: CD12.txt    To: 12.TXT"}, Renaming(f))
+        Click(f.Button_Remove_Non_Numeric)
+        Dim list = Renaming(f)
+        Assert.Equal(1, list.Count(Function(x) x.StartsWith("Renamed: ") AndAlso x.EndsWith("    To: 12.TXT")))
+        Assert.Equal(1, list.Count(Function(x) x.StartsWith("Failed: ") AndAlso x.EndsWith("    To: 12.TXT")))
+        Assert.Equal({"12.TXT", "34.txt", "Q5.log", "XY.txt"}, Names(folder).Where(Function(x) Not x.EndsWith("12.txt")))
+        Assert.Equal(5, Names(folder).Length)
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Trim_file_names_by_each_mode_and_leaves_short_names()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("trim")
+        Write(folder, "ABCDEFG.txt", "a")
+        Write(folder, "abc.txt", "b")
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Trim_File_Suffix_Types.Text = "txt"
+        f.NumericUpDown_Trim_File_Name_Length.Value = 3
+        For Each m In {"Left|DEFG", "Right|ABCD", "Keep L|ABC", "Keep R|EFG"}
+            f.ComboBox_Trim_File_Name.Text = m.Split("|"c)(0)
+            Click(f.Button_Preview_Trim_File_Name)
+            Assert.Equal({"Rename: ABCDEFG.txt    To: " & m.Split("|"c)(1) & ".TXT"}, Renaming(f))
+        Next
+        Click(f.Button_Trim_File_Name)
+        Assert.Equal({"Renamed: ABCDEFG.txt    To: EFG.TXT"}, Renaming(f))
+        Assert.Equal({"EFG.TXT", "abc.txt"}, Names(folder))
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Split_a_file_by_lines_lists_its_pieces_and_stops_at_the_trial_file_count()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("split")
+        f.NumericUpDown_Split_A_File_File_Stop_At.Value = 20
+        f.NumericUpDown_Split_A_File_File_Lines.Value = 100
+        Write(folder, "data.txt", Enumerable.Range(1, 250).Select(Function(i) "line" & i).ToArray())
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Split_A_File_Name.Text = "data.txt"
+        Click(f.Button_Split_A_File_File)
+        Dim pieces = Path.Combine(folder, "SplitFiledata")
+        Assert.Equal({"00001.txt", "00002.txt", "00003.txt"}, Names(pieces))
+        Assert.Equal(Enumerable.Range(101, 100).Select(Function(i) "line" & i), File.ReadAllLines(Path.Combine(pieces, "00002.txt")))
+        Assert.Equal(50, File.ReadAllLines(Path.Combine(pieces, "00003.txt")).Length)
+        Dim list = Items(f.ListBox_Rename_Files)
+        Assert.Equal("Directory: " & folder, list(0))
+        Assert.Equal("File: " & folder & "\SplitFiledata\00001.txt" & vbTab & "Contains:     100 lines" & vbTab & "(Records: 0)" & vbTab & "Last line: line100", list(1))
+        Assert.Equal("data.txt contained 250 lines (0 records) which has been split into 3 files", list.Last())
+
+        Write(folder, "data.txt", Enumerable.Range(1, 2050).Select(Function(i) "line" & i).ToArray())
+        Click(f.Button_Split_A_File_File)
+        Assert.Equal(20, Names(pieces).Length)
+        Assert.Contains("The procedure was stopped early as the total files reached the requested maximum file count of 20 files", Items(f.ListBox_Rename_Files))
+        Assert.Equal("data.txt contained 2000 lines (0 records) which has been split into 20 files", Items(f.ListBox_Rename_Files).Last())
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Split_a_file_by_record_end_ends_each_piece_at_a_record_end_and_stops_at_a_record_count()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("split-records")
+        f.NumericUpDown_Split_A_File_File_Stop_At.Value = 20
+        f.NumericUpDown_Split_A_File_File_Lines.Value = 100
+        Dim lines As New List(Of String)
+        For r = 1 To 8
+            lines.AddRange(Enumerable.Range(1, 29).Select(Function(i) "rec" & r & " field" & i))
+            lines.Add("end of rec" & r)
+        Next
+        Write(folder, "orders.dat", lines.ToArray())
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Split_A_File_Name.Text = "orders.dat"
+        f.ComboBox_Split_A_File_File_Record_End.Text = "END"
+        f.CheckBox_Split_A_File_File_Record_End_Leftmost.Checked = True
+        Click(f.Button_Split_A_File_File)
+        Dim pieces = Path.Combine(folder, "SplitFileorders")
+        Assert.Equal({"00001.dat", "00002.dat"}, Names(pieces))
+        Assert.Equal("end of rec4", File.ReadAllLines(Path.Combine(pieces, "00001.dat")).Last())
+        Assert.Contains("(Records: 4)" & vbTab & "Last line: end of rec8", Items(f.ListBox_Rename_Files)(2))
+        Assert.Equal("orders.dat contained 240 lines (8 records) which has been split into 2 files", Items(f.ListBox_Rename_Files).Last())
+
+        f.NumericUpDown_Split_A_File_Record_Stop_At.Value = 5
+        Click(f.Button_Split_A_File_File)
+        Assert.Equal(30, File.ReadAllLines(Path.Combine(pieces, "00002.dat")).Length)
+        Assert.Contains("The procedure was stopped early as the total records reached the requested maximum record count of 5 records", Items(f.ListBox_Rename_Files))
+    End Sub
+
+#End Region
+
 End Class
