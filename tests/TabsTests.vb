@@ -296,4 +296,137 @@ Public Class TabsTests
 
 #End Region
 
+#Region "View tab"
+
+    <Fact>
+    Public Sub View_pages_through_a_file_and_counts_its_lines()
+        Dim f = NewForm()
+        ' 10000 lines of 50 bytes: 500000 bytes, two and a half pages of 200000.
+        f.ComboBox_View_FileToDisplay.Text = Write(NewFolder("view"), "big.txt", Enumerable.Range(1, 10000).Select(Function(i) "row " & i.ToString("D5") & New String("."c, 39)).ToArray())
+        Dim page = Function(button As Button) As String
+                       Click(button)
+                       Return f.Label_Start_Char_Actual_Position.Text & " " & f.RichTextBox_ViewFileToDisplay.Text.Substring(0, 9)
+                   End Function
+        Assert.Equal("0 row 00001", page(f.Button_ViewFileToDisplay))
+        Assert.Equal("4000", f.Label_View_DisplayedLinesCount.Text)
+        Assert.Equal("9900", f.Label_View_LinesGuessCount.Text)
+        Assert.Equal("200000 row 04001", page(f.Button_ViewPageDown))
+        Assert.Equal("400000 row 08001", page(f.Button_ViewPageDown))
+        Assert.Equal("400000 row 08001", page(f.Button_ViewPageDown))
+        Assert.Equal("200000 row 04001", page(f.Button_ViewPageUp))
+        Assert.Equal("300000 row 06001", page(f.Button_ViewEnd))
+        Assert.Equal("0 row 00001", page(f.Button_ViewStart))
+        Assert.Equal("0 row 00001", page(f.Button_ViewPageUp))
+        Click(f.Button_View_LinesActual)
+        Assert.Equal("10000", f.Label_View_LinesActualCount.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Pretty_XML_indents_the_shown_text_and_on_view_of_an_xml_file_when_auto()
+        Dim f = NewForm()
+        Dim lines = Function() f.RichTextBox_ViewFileToDisplay.Text.Split(ChrW(10)).Select(Function(x) x.TrimEnd(ChrW(13))).Where(Function(x) x <> "").ToArray()
+        f.RichTextBox_ViewFileToDisplay.Text = "<a><b>1</b><c>2</c></a>"
+        Click(f.Button_ViewPretty)
+        Assert.Equal({"<a>", "  <b>1</b>", "  <c>2</c>", "</a>"}, lines())
+        f.CheckBox_ViewAutoPretty.Checked = True
+        f.ComboBox_View_FileToDisplay.Text = Path.Combine(NewFolder("pretty"), "one.xml")
+        File.WriteAllText(f.ComboBox_View_FileToDisplay.Text, "<r><x>9</x></r>")
+        Click(f.Button_ViewFileToDisplay)
+        Assert.Equal({"<r>", "  <x>9</x>", "</r>"}, lines())
+    End Sub
+
+#End Region
+
+#Region "Edit tab"
+
+    ''' <summary>A line of 80 characters: the tag, then each field (1-based column, text) in place.</summary>
+    Private Shared Function Line(ByVal tag As String, ByVal ParamArray fields() As Object) As String
+        Dim chars = tag.PadRight(80).ToCharArray()
+        For i = 0 To fields.Length - 1 Step 2
+            CStr(fields(i + 1)).CopyTo(0, chars, CInt(fields(i)) - 1, CStr(fields(i + 1)).Length)
+        Next
+        Return New String(chars)
+    End Function
+
+    <Fact>
+    Public Sub Run_checks_recalculates_each_record_and_the_totals_and_counts_the_changed_lines()
+        Dim f = NewForm()
+        ' Record 1: labour (S at column 20), rate 1500, hours 2000, crew 100.
+        ' Record 2: equipment (Z), rate 1000, hours 500, crew 1000.
+        Dim source = {"HDR", "ODD 1",
+            Line("ILDB", 12, "000000000001500"), Line("ILDC", 20, "S"), Line("ILDE", 35, "00000000002000", 65, "000100"),
+            "ODD 2",
+            Line("ILDB", 12, "000000000001000"), Line("ILDC", 20, "Z"), Line("ILDE", 35, "00000000000500", 65, "001000"),
+            Line("STL Z"), Line(""), Line(""), Line("VRSAZ"),
+            Line("STL S001500"), Line(""), Line(""), Line("VRSAS"),
+            Line("TLR "), Line("TLRA"), Line("TLRB"), Line("TOT "), Line("TOTA")}
+        f.ComboBox_Edit_FileToSearch.Text = Write(NewFolder("edit"), "job.txt", source)
+        Click(f.Button_Edit_RunChecks)
+        Dim result = f.RichTextBox_Edit_Output.Text.Split(ChrW(10)).Select(Function(x) x.TrimEnd(ChrW(13))).ToArray()
+        Dim field = Function(index As Integer, start As Integer, length As Integer) Mid(result(index), start, length)
+        Assert.Equal("2", f.Label_Edit_RecordCount.Text)
+        Assert.Equal(source.Length + 1, result.Length)
+        ' Labour load 2000*1500/10000*0.1 = 30 -> 3000; wage 3000000-3000; rate 2000-0.
+        Assert.Equal("00000000003000", field(4, 50, 14))
+        Assert.Equal("00000002997000", field(3, 5, 14))
+        Assert.Equal("00000000002000", field(2, 49, 14))
+        ' Equipment load 500*1000/10000*1 = 50 -> 5000; wage 500000-5000; rate 500-100*Int(0.55).
+        Assert.Equal("00000000005000", field(8, 50, 14))
+        Assert.Equal("00000000495000", field(7, 5, 14))
+        Assert.Equal("00000000000500", field(6, 49, 14))
+        ' Equipment total 500*1000/100, labour total 2000*1500/100, labour load 30000*0.15.
+        Assert.Equal("0000000001 000000005000", field(9, 14, 23))
+        Assert.Equal("000000005000", field(12, 66, 12))
+        Assert.Equal("0000000001 000000030000", field(13, 14, 23))
+        Assert.Equal("000000004500", field(14, 57, 12))
+        Assert.Equal("000000034500", field(15, 18, 12))
+        Assert.Equal("000000030000 000000004500 000000034500", field(16, 27, 38))
+        Assert.Equal("0000000002 000000035000", field(17, 5, 23))
+        Assert.Equal("000000039500", field(18, 57, 12))
+        Assert.Equal("000000039500", field(19, 5, 12))
+        Assert.Equal("000000035000 000000035000 000000004500 000000039500", field(20, 5, 51))
+        Assert.Equal("000000039500", field(21, 5, 12))
+        Assert.Equal(source.Take(2), result.Take(2))
+        Assert.Equal("19", f.Label_Edit_ChangesCount.Text)
+        Assert.Equal(f.ComboBox_Edit_FileToSearch.Text, f.ComboBox_Edit_FileToSearch.Items(0))
+    End Sub
+
+#End Region
+
+#Region "Settings"
+
+    <Fact>
+    Public Sub Combo_box_histories_saved_at_exit_come_back_at_start()
+        Dim f = NewForm()
+        Try
+            f.ComboBox_File_To_Search.Items.AddRange({"/data/one.txt", "/data/two.txt", "C:\FileFilter\%FF%\SearchResults.txt", "/data/one.txt"})
+            f.ComboBox_Split_A_File_Record_Label.Items.Add("<id>")
+            f.ComboBox_View_FileToDisplay.Items.Add("/data/big.log")
+            Run(f, "Save_Settings")
+            Assert.Contains("ComboBox_Split_A_File_Record_Label|<id>", File.ReadAllLines("C:\FileFilter\Data\Combobox.dat"))
+            Dim g = NewForm()
+            Assert.Equal({"/data/one.txt", "/data/two.txt"}, g.ComboBox_File_To_Search.Items.Cast(Of String))
+            Assert.Equal({"<id>"}, g.ComboBox_Split_A_File_Record_Label.Items.Cast(Of String))
+            Assert.Equal({"/data/big.log"}, g.ComboBox_View_FileToDisplay.Items.Cast(Of String))
+            Assert.True(GetField(g, "gv_LoadSuccessful"))
+        Finally
+            File.Delete("C:\FileFilter\Data\Combobox.dat")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub F1_to_F5_select_the_first_five_tabs()
+        Dim f = NewForm()
+        f.TabControl1.SelectedIndex = 7
+        For Each k In {Keys.F3, Keys.F1, Keys.F4, Keys.F2, Keys.F5}
+            Raise(f, "OnKeyDown", New KeyEventArgs(k))
+            Assert.Equal(k - Keys.F1, f.TabControl1.SelectedIndex)
+        Next
+        Assert.Equal("FTP", f.TabControl1.SelectedTab.Text)
+        Raise(f, "OnKeyDown", New KeyEventArgs(Keys.F6))
+        Assert.Equal(4, f.TabControl1.SelectedIndex)
+    End Sub
+
+#End Region
+
 End Class
