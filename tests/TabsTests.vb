@@ -68,6 +68,10 @@ Public Class TabsTests
         Assert.False(f.CheckBox_Quotes.Checked)
         Dim shown = Answering(DialogResult.OK, Sub() Click(f.Button_Dequote))
         Assert.Equal({"Unable to De-quote: Please 'Save to file' first and then click the 'De-quote' button"}, shown)
+        SetField(f, "gv_macro_play", False)
+        f.ComboBox_File_Name.Text = Path.Combine(WorkFolder, "save", "missing.csv")
+        shown = Answering(DialogResult.OK, Sub() Click(f.Button_Refresh))
+        Assert.Single(shown, Function(x) x.EndsWith("Unable to find file " & Path.Combine(WorkFolder, "save", "missing.csv")))
     End Sub
 
     <Fact>
@@ -167,7 +171,7 @@ Public Class TabsTests
         f.TextBox_Directory_Name.Text = folder
         Click(f.Button_Preview_Rename)
         Assert.Equal({"Directory: " & folder & "\", "Rename: old1.txt    To: new1.txt", "Rename: old2.txt    To: new2.txt", "Rename: gone.txt    To: new3.txt"}, Items(f.ListBox_Rename_Files))
-        Assert.Equal({"map.csv", "old1.txt", "old2.txt"}.Skip(1), Names(folder))
+        Assert.Equal({"old1.txt", "old2.txt"}, Names(folder))
         Click(f.Button_Rename_Files)
         Assert.Equal({"new1.txt", "new2.txt"}, Names(folder))
         Assert.Equal("Renamed: old1.txt    To: new1.txt", Items(f.ListBox_Rename_Files)(1))
