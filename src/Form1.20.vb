@@ -117,6 +117,16 @@ Partial Public Class Form1
                 Unzip_Click()
             Case "Zip_Click"
                 Zip_CLick()
+            Case "Dequote_Click"
+                Dequote_Click()
+            Case "Clear_Results_Click"
+                Clear_Results_Click()
+            Case "Filter_Convert_To_Columns_Click"
+                Filter_Convert_To_Columns_Click()
+            Case "Clear_Additional_Phrase_Click"
+                Clear_Additional_Phrase_Click()
+            Case "Clear_Additional_Phrase1_Click"
+                Clear_Additional_Phrase1_Click()
         End Select
 
     End Sub
