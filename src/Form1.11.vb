@@ -343,7 +343,7 @@ Partial Public Class Form1
                                         End If
                                     Else
                                         ' Do the a search of the inslist array.
-                                        If v_int_last_in > 0 Then
+                                        If v_int_last_in >= v_int_first_in Then
 
                                             ' From here v_bln_exact_word is overwritten. excList
                                             ' starts accepted and one hit rejects; incList starts

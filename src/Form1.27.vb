@@ -8,7 +8,6 @@ Partial Public Class Form1
     Private Sub File_Sort_By_Date_Click()
         'sort the files by date changed like the CLI
         'doesnt work with csv
-        'bug: might get double blank rows if found files at the end of the results
         'get listbox items and split date files into individual items then index the date
         'sort and display date order. sort by date created here
         Dim aPos As Integer
@@ -33,7 +32,7 @@ Partial Public Class Form1
         'Sortable date and time for UTC    yyyy '-' MM '-' dd HH':'mm':'ss
 
         If aLastPos > 0 Then
-            If ListBox_Results.Items.Item(aLastPos - 1) <> "" Then
+            If ListBox_Results.Items.Item(aLastPos) <> "" Then
                 ' Ends the list with a blank row so the last group also carries a separator once
                 ' it is moved up in the order.
                 ListBox_Results.Items.Add("")

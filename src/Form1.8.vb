@@ -422,6 +422,8 @@ Partial Public Class Form1
         ComboBox_List_To_Find.Text = v_holduphrase
         ComboBox_Additional_Phrase.Text = v_UpperPhrase
         ComboBox_Additional_Phrase1.Text = v_holduphrase1
+        ComboBox_Start_Of_Record.Text = v_holdstartsearchdem
+        ComboBox_End_Of_Record.Text = v_Holdendsearchdem
         ComboBox_Search_File_Types.Text = v_SearchType
         ' Restoring the checkbox undoes a folder search that was forced above.
         CheckBox_Search_Directory.Checked = v_SearchSubDirectories
