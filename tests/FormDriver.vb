@@ -25,12 +25,14 @@ Public Module FormDriver
         WindowsApplication1.My.MyProject.Forms.Form1 = Nothing
         Dim f As Form1 = WindowsApplication1.My.MyProject.Forms.Form1
         If prepare Then
-            For Each d In {"C:\FileFilter", "C:\FileFilter\Data", "C:\FileFilter\Macros", "C:\FileFilter\Logs", "C:\FileFilter\Macros\", "C:\FileFilter\Searches"}
-                Directory.CreateDirectory(d)
-            Next
             Folder_Number += 1
             SetField(f, "gv_folder", "Searches\" & Process.GetCurrentProcess().Id & "_" & Folder_Number)
-            Directory.CreateDirectory("C:\FileFilter\" & GetField(f, "gv_folder"))
+            ' Under MONO_IOMAP=all the file streams take C:\FileFilter\... as nested folders while
+            ' CreateDirectory takes it as one name, so there both are made.
+            For Each d In {"", "\Data", "\Macros", "\Logs", "\Macros\", "\Searches", "\" & GetField(f, "gv_folder")}
+                Directory.CreateDirectory("C:\FileFilter" & d)
+                If Environment.GetEnvironmentVariable("MONO_IOMAP") IsNot Nothing Then Directory.CreateDirectory(Path.Combine(WorkFolder, "C:", "FileFilter" & d.Replace("\", "/")))
+            Next
             If File.Exists("C:\FileFilter\Data\Combobox.dat") Then Run(f, "Load_Settings")
             Run(f, "Macro_Record_Click")
             SetField(f, "gv_Startup", False)
@@ -76,17 +78,26 @@ Public Module FormDriver
     End Sub
 
     ''' <summary>
-    ''' Runs the action and answers each message box it shows with the given button; returns the
-    ''' caption and text of each box.
+    ''' Runs the action and answers each message box it shows with the given button, and each file
+    ''' dialog, when a path to pick is given, by typing it into the dialog's file name box and
+    ''' pressing Open (the dialog starts in the path's folder); returns the caption and text of each
+    ''' message box and the title of each file dialog.
     ''' </summary>
-    Public Function Answering(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
+    Public Function Answering(ByVal answer As DialogResult, ByVal action As Action, Optional ByVal pick As String = Nothing) As List(Of String)
         Dim shown As New List(Of String)
+        Dim answered As New HashSet(Of Form)
+        If pick IsNot Nothing Then GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Path.GetDirectoryName(pick)})
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If open.GetType().Name = "MessageBoxForm" Then
                                            shown.Add(open.Text & ": " & open.GetType().GetField("msgbox_text", Any).GetValue(open))
                                            open.DialogResult = answer
+                                       ElseIf pick IsNot Nothing AndAlso open.GetType().Name = "DialogForm" AndAlso answered.Add(open) Then
+                                           Dim dialog = GetType(CommonDialog).GetNestedType("DialogForm", Any).GetField("owner", Any).GetValue(open)
+                                           shown.Add(open.Text)
+                                           GetType(FileDialog).GetField("fileNameComboBox", Any).GetValue(dialog).Text = pick
+                                           open.BeginInvoke(Sub() GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Any).Invoke(dialog, {Nothing, EventArgs.Empty}))
                                        End If
                                    Next
                                End Sub
@@ -98,6 +109,16 @@ Public Module FormDriver
             timer.Dispose()
         End Try
         Return shown
+    End Function
+
+    ''' <summary>The control's own Visible setting (the form itself is never shown behind the licence check).</summary>
+    Public Function Shown(ByVal c As Control) As Boolean
+        Return GetType(Control).GetProperty("VisibleInternal", Any).GetValue(c)
+    End Function
+
+    ''' <summary>A list box's rows, without trailing blanks and line ends.</summary>
+    Public Function Items(ByVal list As ListBox) As String()
+        Return list.Items.Cast(Of Object).Select(Function(x) x.ToString().TrimEnd()).ToArray()
     End Function
 
     ''' <summary>A new empty folder below the working folder.</summary>

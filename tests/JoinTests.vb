@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Issue 7: the handlers joined by Handles clauses, each run by raising its control's own event
 ''' (OnDragEnter, OnDragDrop, OnMouseClick, OnClick, or the Checked / SelectedIndex / Value
@@ -7,48 +5,8 @@ Imports System.Reflection
 ''' Grouped by tab.
 ''' </summary>
 Public Class JoinTests
-    Private Const Any As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-
-    ''' <summary>The control's own Visible setting (the form itself is never shown behind the licence check).</summary>
-    Private Shared Function Shown(ByVal c As Control) As Boolean
-        Return GetType(Control).GetProperty("VisibleInternal", Any).GetValue(c)
-    End Function
-
     Private Shared Function Drag(ByVal data As DataObject) As DragEventArgs
         Return New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
-    End Function
-
-    ''' <summary>
-    ''' Runs the action and answers each file dialog it opens by typing the path into the dialog's
-    ''' file name box and pressing Open (the dialog starts in the path's folder, as after a user's
-    ''' last pick there); returns the titles of the dialogs and the text of any message shown.
-    ''' </summary>
-    Private Shared Function Picking(ByVal pick As String, ByVal action As Action) As List(Of String)
-        Dim shown As New List(Of String)
-        Dim answered As New HashSet(Of Form)
-        GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig").GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Path.GetDirectoryName(pick)})
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If open.GetType().Name = "MessageBoxForm" Then
-                                           shown.Add(open.GetType().GetField("msgbox_text", Any).GetValue(open))
-                                           open.DialogResult = DialogResult.OK
-                                       ElseIf open.GetType().Name = "DialogForm" AndAlso answered.Add(open) Then
-                                           Dim dialog = GetType(CommonDialog).GetNestedType("DialogForm", Any).GetField("owner", Any).GetValue(open)
-                                           shown.Add(open.Text)
-                                           GetType(FileDialog).GetField("fileNameComboBox", Any).GetValue(dialog).Text = pick
-                                           open.BeginInvoke(Sub() GetType(FileDialog).GetMethod("OnClickOpenSaveButton", Any).Invoke(dialog, {Nothing, EventArgs.Empty}))
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Stop()
-            timer.Dispose()
-        End Try
-        Return shown
     End Function
 
     ''' <summary>A FileDrop onto each box is allowed by DragEnter and puts the first path in; other data is refused.</summary>
@@ -75,9 +33,9 @@ Public Class JoinTests
             cb.Text = "before"
             SetField(f, "gv_LastMouseClick", Date.Now.AddSeconds(-1))
             Dim click = New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)
-            Assert.Empty(Picking(a, Sub() Raise(cb, "OnMouseClick", click)))
+            Assert.Empty(Answering(DialogResult.OK, Sub() Raise(cb, "OnMouseClick", click), a))
             Assert.Equal("before", cb.Text)
-            Assert.Equal({"Choose a file"}, Picking(a, Sub() Raise(cb, "OnMouseClick", click)))
+            Assert.Equal({"Choose a file"}, Answering(DialogResult.OK, Sub() Raise(cb, "OnMouseClick", click), a))
             Assert.Equal(a, cb.Text)
         Next
     End Sub

@@ -34,10 +34,6 @@ Public Class MacroTests
         Assert.Empty(Answering(DialogResult.OK, Sub() Click(f.Button_Macro_Start)))
     End Sub
 
-    Private Shared Function Items(ByVal list As ListBox) As String()
-        Return list.Items.Cast(Of Object).Select(Function(x) x.ToString()).ToArray()
-    End Function
-
     Private Shared Function Steps(ByVal name As String) As String()
         Return File.ReadAllLines("C:\FileFilter\Macros\" & name & ".ffm").Where(Function(l) l.StartsWith("BU|")).ToArray()
     End Function
@@ -63,7 +59,7 @@ Public Class MacroTests
         Assert.Equal({"BU|Search_Click|", "BU|Refresh_Listbox_Grid|", "BU|Dequote_Click|"}, Steps("MT Daily"))
         Dim results = Items(f.ListBox_Results), grid = Items(f.ListBox_Grid)
         Assert.Equal({Fruit, "apple pie", "apple tart"}, results)
-        Assert.Equal("a       |b       ", grid(1))
+        Assert.Equal("a       |b", grid(1))
 
         Dim g = NewForm()
         Play(g, "MT Daily")

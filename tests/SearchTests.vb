@@ -9,12 +9,7 @@ Public Class SearchTests
 
     ''' <summary>The result rows, without the line end each found line keeps.</summary>
     Private Shared Function Results(ByVal f As Form1) As String()
-        Return f.ListBox_Results.Items.Cast(Of Object).Select(Function(x) CStr(x).TrimEnd(ControlChars.Cr, ControlChars.Lf)).ToArray()
-    End Function
-
-    ''' <summary>Whether the control is set visible (the form itself is never shown behind the licence check).</summary>
-    Private Shared Function Shown(ByVal c As Control) As Boolean
-        Return GetField(c, "is_visible")
+        Return Items(f.ListBox_Results)
     End Function
 
     ''' <summary>A file the test owns, named as a user names it: "C:\Work\name" (one file name in the working folder here).</summary>
@@ -38,21 +33,9 @@ Public Class SearchTests
         Click(f.Button_Search)
     End Sub
 
-    ''' <summary>
-    ''' NewForm's set-up for the MONO_IOMAP=all pass: there the file streams take C:\FileFilter\...
-    ''' as nested folders while CreateDirectory takes it as one name, so both are made.
-    ''' </summary>
+    ''' <summary>A prepared form for the MONO_IOMAP=all pass, where the copy to the session folder (a C:\ path) is not reached.</summary>
     Private Shared Function IoMapForm() As Form1
-        Dim f = NewForm(False)
-        Dim folder = "Searches\" & Process.GetCurrentProcess().Id & "_io" & Environment.TickCount
-        For Each d In {"", "\Data", "\Macros", "\Logs", "\Searches", "\" & folder}
-            Directory.CreateDirectory("C:\FileFilter" & d)
-            Directory.CreateDirectory(Path.Combine(WorkFolder, "C:", "FileFilter" & d.Replace("\", "/")))
-        Next
-        SetField(f, "gv_folder", folder)
-        Run(f, "Macro_Record_Click")
-        SetField(f, "gv_Startup", False)
-        ' The copy to the session folder is a C:\ path, which this pass does not reach.
+        Dim f = NewForm()
         f.CheckBox_Use_Original_File.Checked = True
         Return f
     End Function
@@ -197,7 +180,7 @@ Public Class SearchTests
         f.CheckBox_Display_File_Name.Checked = True
         f.CheckBox_Display_File_Updated_Date.Checked = True
         Search(f)
-        Assert.Equal("Updated: " & File.GetLastWriteTime(p).ToString() & " ", Results(f)(0))
+        Assert.Equal("Updated: " & File.GetLastWriteTime(p).ToString(), Results(f)(0))
         Assert.Equal(p, Results(f)(1))
     End Sub
 

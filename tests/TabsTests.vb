@@ -10,10 +10,6 @@ Public Class TabsTests
         Return p
     End Function
 
-    Private Shared Function Items(ByVal list As ListBox) As List(Of String)
-        Return list.Items.Cast(Of Object).Select(Function(x) x.ToString().TrimEnd()).ToList()
-    End Function
-
     ''' <summary>A form with a comma file of a header and three rows loaded in the grid (Grid button).</summary>
     Private Shared Function GridForm(ByVal folder As String) As Form1
         Dim f = NewForm()
