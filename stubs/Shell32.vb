@@ -69,6 +69,8 @@ Namespace Shell32
                     For Each source In sources
                         If Directory.Exists(source) Then
                             Dim root = IO.Path.GetFileName(source.TrimEnd(IO.Path.DirectorySeparatorChar))
+                            ' The folder's own entry, so that an empty folder is one of the archive's items too.
+                            archive.CreateEntry(root & "/")
                             For Each f In Directory.GetFiles(source, "*", SearchOption.AllDirectories)
                                 archive.CreateEntryFromFile(f, root & "/" & f.Substring(source.Length).TrimStart(IO.Path.DirectorySeparatorChar).Replace(IO.Path.DirectorySeparatorChar, "/"c))
                             Next
