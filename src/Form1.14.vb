@@ -700,7 +700,7 @@ Partial Public Class Form1
 
                         'Loop for columns to filter on
 
-                        For l_Filter_Col = 0 To l_C_count - 1
+                        For l_Filter_Col = 0 To DataGridView_Results.ColumnCount - 1
 
                             l_Value_Match = ""
                             l_C1 = " "

@@ -34,8 +34,8 @@ Partial Public Class Form1
         Else
             Form_ScratchPad.WindowState = FormWindowState.Normal
         End If
-        ' If the clipboard holds no text, GetData returns Nothing and the box shows empty.
-        Form_ScratchPad.TextBox_CurrentClipboard.Text = Clipboard.GetDataObject.GetData(DataFormats.Text)
+        ' If the clipboard holds no text, or nothing at all (Mono then has no data object), the box shows empty.
+        Form_ScratchPad.TextBox_CurrentClipboard.Text = Clipboard.GetDataObject?.GetData(DataFormats.Text)
         Form_ScratchPad.BringToFront()
         Form_ScratchPad.Refresh()
         ' Focus and the caret move to the start of the pad only outside automated play.

@@ -250,6 +250,11 @@ Public Class FilterColumnTests
     End Sub
 
     <Fact>
+    Public Sub Every_ticked_column_is_written_past_an_unticked_one()
+        Assert.Equal({"A1,10,0-306-40615-2", "B2,25,080442957X", "C3,5,no isbn", "A1,7,9780306406157"}, Filtered(0, Sub(f) f.DataGridView_Results.Rows(0).Cells(1).Value = False))
+    End Sub
+
+    <Fact>
     Public Sub Where_value_keeps_the_matching_lines_and_drops_the_others()
         Assert.Equal({"A1,apple,10,0-306-40615-2", "B2,banana,25,080442957X"}, Filtered(2, Sub(f) Where(f, ">", "8", True)))
         Assert.Equal({"10", "25", "5", "7"}, Column(Filtered(2, Sub(f) Where(f, ">", "8", False)), 2))
