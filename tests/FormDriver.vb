@@ -128,4 +128,9 @@ Public Module FormDriver
         Directory.CreateDirectory(d)
         Return d
     End Function
+
+    ''' <summary>A new empty folder below the working folder, named with "\" as a Windows user names it (MONO_IOMAP=all pass).</summary>
+    Public Function UserFolder(ByVal name As String) As String
+        Return NewFolder(name).Replace("/", "\")
+    End Function
 End Module

@@ -133,11 +133,11 @@ Public Class OutsideTests
 
     <Fact, Trait("Paths", "IoMap")>
     Public Sub Move_file_sends_the_email_with_the_file_copies_it_and_deletes_the_source()
-        ' Unprepared: under MONO_IOMAP=all the prepared form's C:\FileFilter session folder cannot be written.
+        ' Unprepared: the move needs no session folder.
         Dim f = NewForm(False)
         ' The user's folders as a Windows user names them, the form the program joins with "\".
-        Dim source = NewFolder("move").Replace("/", "\") & "\report.txt"
-        Dim dest = NewFolder("moved").Replace("/", "\")
+        Dim source = UserFolder("move") & "\report.txt"
+        Dim dest = UserFolder("moved")
         File.WriteAllText(source, "report body")
         File.SetLastWriteTime(source, Date.Now.AddHours(-1))
         Dim mark = "Moved " & Guid.NewGuid().ToString("N")

@@ -95,11 +95,6 @@ End Class
 <Trait("Paths", "IoMap")>
 Public Class ZipTests
 
-    ' A user's folder as a Windows user names it, the form the program joins with "\".
-    Private Shared Function UserFolder(ByVal name As String) As String
-        Return NewFolder(name).Replace("/", "\")
-    End Function
-
     Private Shared Function Entries(ByVal zip As String) As Dictionary(Of String, String)
         Using archive = Compression.ZipFile.OpenRead(zip)
             Return archive.Entries.ToDictionary(Function(e) e.FullName, Function(e) New StreamReader(e.Open()).ReadToEnd())
