@@ -263,26 +263,19 @@ Partial Public Class Form1
                     If v_bln_continue_search = True Then
                         ' One pass per occurrence of the current term in v_txt.
                         Do
-                            ' An empty term is treated as not found. IndexOf with "" would return
-                            ' the start position every time, reporting a match wherever the search
-                            ' resumes.
-                            If v_string_ucase_input_line <> "" Then
-                                If CheckBox_Case_Sensitive.Checked = False Then
-                                    If v_backwards = False Then
-                                        v_int_position_found = v_string_upper.IndexOf(v_string_ucase_input_line, v_int_position_new_search)
-                                    Else
-                                        v_int_position_found = v_string_upper.LastIndexOf(v_string_ucase_input_line, v_int_position_new_search)
-                                    End If
+                            If CheckBox_Case_Sensitive.Checked = False Then
+                                If v_backwards = False Then
+                                    v_int_position_found = v_string_upper.IndexOf(v_string_ucase_input_line, v_int_position_new_search)
                                 Else
-                                    If v_backwards = False Then
-                                        'lp-39 Case Sensitivity.
-                                        v_int_position_found = v_txt.IndexOf(v_string_ucase_input_line, v_int_position_new_search)
-                                    Else
-                                        v_int_position_found = v_txt.LastIndexOf(v_string_ucase_input_line, v_int_position_new_search)
-                                    End If
+                                    v_int_position_found = v_string_upper.LastIndexOf(v_string_ucase_input_line, v_int_position_new_search)
                                 End If
                             Else
-                                v_int_position_found = -1
+                                If v_backwards = False Then
+                                    'lp-39 Case Sensitivity.
+                                    v_int_position_found = v_txt.IndexOf(v_string_ucase_input_line, v_int_position_new_search)
+                                Else
+                                    v_int_position_found = v_txt.LastIndexOf(v_string_ucase_input_line, v_int_position_new_search)
+                                End If
                             End If
 
                             If v_int_position_found > -1 Then
@@ -1036,14 +1029,15 @@ Partial Public Class Form1
                             End If
 
                             ' A forward search resumes just past the end of the last line used. A
-                            ' backward search resumes one before the start of the match, clamped
-                            ' at 0.
+                            ' backward search resumes one before the start of the line used (which
+                            ' TrimString leaves 1-based), and ends once that is before the text.
                             If v_backwards = False Then
                                 v_int_position_new_search = v_int_match_field_position + 1
                             Else
-                                v_int_position_new_search = v_int_original_match_position - 1
+                                v_int_position_new_search = v_int_original_match_position - 2
                                 If v_int_position_new_search < 0 Then
                                     v_int_position_new_search = 0
+                                    v_bln_found = False
                                 End If
                             End If
                             ' Past the end of the text there is nothing left to search, so the

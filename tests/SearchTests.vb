@@ -294,6 +294,44 @@ Public Class SearchTests
         Assert.Equal({p, "apple", "apple pie", "<FOUND>,2"}, Results(f))
     End Sub
 
+    <Fact>
+    Public Sub A_file_over_150000000_bytes_is_searched_in_chunks()
+        Dim p = "C:\Work\large.txt"
+        Dim line = New String("x"c, 98) & vbCrLf
+        Using w As New StreamWriter(p)
+            For i = 1 To 1700000
+                w.Write(If(i = 3 OrElse i = 850000 OrElse i = 1699998, "needle at " & i & vbCrLf, line))
+            Next
+        End Using
+        Try
+            Dim f = Searched(p, "needle")
+            Assert.Equal({p, "needle at 3", "needle at 850000", "needle at 1699998"}, Results(f))
+            Assert.Equal("3", f.Label_Matches_Count.Text)
+            ' Backwards the chunks are read from the end, so the lines come last first.
+            f = NewForm()
+            f.CheckBox_SearchBackwards.Checked = True
+            f.ComboBox_File_To_Search.Text = p
+            Search(f, "needle")
+            Assert.Equal({p, "needle at 1699998", "needle at 850000", "needle at 3"}, Results(f))
+        Finally
+            File.Delete(p)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_empty_phrase_takes_every_line_and_ends_forwards_and_backwards()
+        Dim p = UserFile("empty.txt", Fruit)
+        Dim f = Searched(p, "")
+        Assert.Equal({p, "one apple", "two pear", "three Apple pie"}, Results(f))
+        f.CheckBox_SearchBackwards.Checked = True
+        Search(f)
+        Assert.Equal({p, "three Apple pie", "two pear", "one apple"}, Results(f))
+        Assert.Equal("3", f.Label_Matches_Count.Text)
+        ' A one-letter term at a line start is found once backwards too.
+        Search(f, "t")
+        Assert.Equal({p, "three Apple pie", "two pear"}, Results(f))
+    End Sub
+
     ' ---------------------------------------------------------------- Work on the results
 
     <Fact>
