@@ -624,7 +624,7 @@ Partial Public Class Form1
     Private Sub CheckBox_Change_To_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_Change_To.CheckedChanged
         ' Check for running combo box macro 
         If CheckBox_Compare_Where.Checked = True Then
-            If ComboBox_Compare_Where.SelectedItem.ToString = "Replace" Then
+            If ComboBox_Compare_Where.Text = "Replace" Then
                 CheckBox_Change_To.Checked = True
             End If
         End If

@@ -685,10 +685,9 @@ Partial Public Class Form1 'Combined with the other listed components
                 Next
 
                 ' When the first free slot is the last index, both arrays grow by 100 together,
-                ' keeping values and counts paired by index.
+                ' keeping values and counts paired by index, and the value takes that slot.
                 If v_count_match = 0 Then
                     If v_loop = v_count_rows_exist Then
-                        v_loop = v_count_rows_exist + 1
                         v_count_rows_exist = v_count_rows_exist + 100
                         ReDim Preserve v_str(v_count_rows_exist)
                         ReDim Preserve v_num(v_count_rows_exist)

@@ -315,9 +315,10 @@ Partial Public Class Form1
 
     Private Sub FFExit()
 
-        ' Settings are written only in interactive runs, and only after gv_LoadSuccessful is set,
-        ' so an unattended run never changes the saved settings.
-        If gv_Automated_Macro_Play = False And gv_LoadSuccessful Then
+        ' Settings are written only in interactive runs, and only after gv_LoadSuccessful is set
+        ' or when there is no settings file yet (a first run), so an unattended run never changes
+        ' the saved settings and a load that failed part way never overwrites them.
+        If gv_Automated_Macro_Play = False And (gv_LoadSuccessful Or Not IO.File.Exists("C:\FileFilter\Data\Combobox.dat")) Then
             Save_Settings()
         End If
 

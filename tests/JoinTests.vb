@@ -88,6 +88,14 @@ Public Class JoinTests
     End Sub
 
     <Fact>
+    Public Sub Filter_tab_Change_to_ticked_before_a_Where_operator_shows_its_controls()
+        Dim f = NewForm()
+        f.CheckBox_Compare_Where.Checked = True
+        f.CheckBox_Change_To.Checked = True
+        Assert.True(Shown(f.TextBox_Change_To))
+    End Sub
+
+    <Fact>
     Public Sub Filter_tab_Pad_Append_left_and_right_show_and_hide_their_controls()
         Dim f = NewForm()
         Dim pad = {f.Label_Filter_Pad_Columns, f.ComboBox_Trim, f.NumericUpDown_Trim, f.TextBox_Pad_Char}

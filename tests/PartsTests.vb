@@ -89,6 +89,28 @@ Public Class ScratchPadTests
         End Try
     End Sub
 
+    ''' <summary>The test assembly's entry, started by A_first_run_saves_its_settings_at_exit: a form with no settings file yet exits as the program does.</summary>
+    Public Shared Sub Main()
+        Dim f = NewForm()
+        f.ComboBox_List_To_Find.Items.Add("first run")
+        Pad().RichTextBox_Note1.Text = "first note"
+        ' Form1_Load sets the last-used date that FFExit stores.
+        SetField(f, "gv_DateLastUsed", Date.Now.ToString())
+        Run(f, "FFExit")
+    End Sub
+
+    <Fact>
+    Public Sub A_first_run_saves_its_settings_at_exit()
+        Using child = Process.Start(New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FileFilter.Tests.exe")) With {.UseShellExecute = False})
+            child.WaitForExit()
+            Assert.Equal(0, child.ExitCode)
+            Dim folder = Path.Combine(Path.GetTempPath(), "filefilter-tests-" & child.Id)
+            Assert.Contains("ComboBox_List_To_Find|first run", File.ReadAllLines(Path.Combine(folder, "C:\FileFilter\Data\Combobox.dat")))
+            Assert.Equal("first note", File.ReadAllText(Path.Combine(folder, "C:\FileFilter\Data\TextNote1.dat")))
+            Directory.Delete(folder, True)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Zip file and Unzip file on the Move/email tab, through the Shell32 stand-in.</summary>
@@ -204,11 +226,11 @@ Public Class FilterColumnTests
 
     ' Loads the data file on the Filter tab as the Grid's refresh button does, ticks all columns
     ' but the last, sets the options and runs Filter column.
-    Private Shared Function Filtered(ByVal column As Integer, ByVal options As Action(Of Form1), Optional ByRef form As Form1 = Nothing) As String()
+    Private Shared Function Filtered(ByVal column As Integer, ByVal options As Action(Of Form1), Optional ByRef form As Form1 = Nothing, Optional ByVal lines As String() = Nothing) As String()
         Dim f = NewForm()
         form = f
         Dim source = SessionFile(f, "data.csv")
-        File.WriteAllLines(source, Data)
+        File.WriteAllLines(source, If(lines, Data))
         f.ComboBox_File_Name.Text = source
         f.CheckBox_Comma.Checked = True
         Click(f.Button_Refresh_Listbox_Grid)
@@ -352,6 +374,16 @@ Public Class FilterColumnTests
 
         Filtered(2, Sub(x) Where(x, ">", "6", True), f)
         Assert.Equal("42", f.Label_FilterColTotalValue.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Count_data_keeps_the_hundredth_value_when_its_lists_grow()
+        Dim f As Form1 = Nothing
+        Filtered(0, Sub(x) x.CheckBox_CountData.Checked = True, f, Enumerable.Range(1, 100).Concat({100}).Select(Function(i) "v" & i & ",a,b,c,d").ToArray())
+        Dim rows = f.ListBox_Results.Items.Cast(Of String).Select(Function(s) s.Trim()).ToArray()
+        Assert.Equal(102, rows.Length)
+        Assert.Contains("v100 = 2", rows)
+        Assert.Equal("Total count = 101", rows.Last())
     End Sub
 
     <Fact>
