@@ -475,11 +475,10 @@ Partial Public Class Form1
                     v_file_can_be_output = False
                 End If
             End If
-            'Checks file size meets users criteria
+            'Checks file size meets users criteria. Below the minimum the file is refused; meeting it
+            ' leaves the age test's answer.
             If NumericUpDown_Minimum_Byte_Size.Value > 0 Then
-                If v_file_size >= NumericUpDown_Minimum_Byte_Size.Value Then
-                    v_file_can_be_output = True
-                Else
+                If v_file_size < NumericUpDown_Minimum_Byte_Size.Value Then
                     v_file_can_be_output = False
                 End If
             End If

@@ -196,11 +196,11 @@ Partial Public Class Form1
                           End If
                       End If
 
-                      ' Size rules apply only when a minimum is set. Meeting the minimum sets the
-                      ' copy/delete flag but never clears it.
+                      ' Size rules apply only when a minimum is set. A file below the minimum clears
+                      ' the copy/delete flag; meeting it leaves the age test's answer.
                       If NumericUpDown_Minimum_Byte_Size.Value > 0
-                          If v_email_size >= NumericUpDown_Minimum_Byte_Size.Value Then
-                              v_Send_Email = True
+                          If v_email_size < NumericUpDown_Minimum_Byte_Size.Value Then
+                              v_Send_Email = False
                           End If
                           If CheckBox_Send_An_Email.Checked
                               ' When "email if below minimum" is unchecked, the email goes out at
@@ -224,8 +224,9 @@ Partial Public Class Form1
                       End If
                     Else
                         ' A missing source file or missing associated file triggers an email only
-                        ' when both checkboxes are ticked. The copy/delete flag stays "Y" from the
-                        ' loop start, so the copy and delete steps check File.Exists again.
+                        ' when both checkboxes are ticked. Nothing is copied or deleted until both
+                        ' are there.
+                        v_Send_Email = False
                         If CheckBox_Send_An_Email.Checked And CheckBox_Email_If_File_Below_Minimum_Size.Checked
                             v_must_send_email = true
                         End If

@@ -120,7 +120,6 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub FTP_File_Check(ByVal v_FTP_Server, ByVal v_FTP_User, ByVal v_FTP_Password, ByVal v_FTP_File, ByVal v_FTP_Minimum_file_size, ByVal v_FTP_Required_Associated_File, ByVal v_data_direction, ByVal v_Copy_FTP_File_To, ByVal v_LogFile)
         Dim v_actual_file_size As Integer
-        Dim v_associated_file_size As Integer
         Dim v_min_size_pass As Boolean
         Dim v_file_exists As Boolean
 
@@ -137,7 +136,6 @@ Partial Public Class Form1
         ' Flags start as passing, so a check that is not configured never blocks the transfer.
         v_file_exists = True
 
-        v_associated_file_size = 0
         v_min_size_pass = True
 
 
@@ -306,9 +304,8 @@ Partial Public Class Form1
             If v_FTP_Required_Associated_File <> "" Then
 
                 v_associated_file_exists = False
-                v_associated_file_size = GetFileSize(v_FTP_Required_Associated_File)
-                ' A size of 0 still counts as existing. Only -1 fails.
-                If v_associated_file_size >= 0 Then v_associated_file_exists = True
+                ' An empty associated file counts as existing, so existence is tested, not size.
+                If File.Exists(v_FTP_Required_Associated_File) Then v_associated_file_exists = True
                 FTP_Report(v_FTP_Server, v_FTP_User, v_FTP_Password, v_FTP_File, v_FTP_Minimum_file_size, v_FTP_Required_Associated_File, v_data_direction, v_Copy_FTP_File_To, v_actual_file_size, v_associated_file_exists, v_file_exists, v_LogFile)
 
             End If

@@ -57,7 +57,25 @@ Public Class OutsideTests
         f.TextBox_FTP_User.Text = Env("FF_FTP_USER")
         f.TextBox_FTP_Password.Text = Env("FF_FTP_PASS")
         f.CheckBox_FTP_Log_Connection_Transaction.Checked = True
+        f.ComboBox_FTP_Output_to_file.Text = SessionFile(f, "ftp.log")
     End Sub
+
+    ''' <summary>A new folder on the FTP server, named for the form's session folder.</summary>
+    Private Shared Function RemoteFolder(ByVal f As Form1, ByVal name As String) As String
+        Dim remote = Path.Combine(Env("FF_FTP_DIR"), name & GetField(f, "gv_folder").ToString().Replace("\", "_"))
+        Directory.CreateDirectory(remote)
+        Return remote
+    End Function
+
+    ''' <summary>An unprepared form (the move needs no session folder) set to copy the source into the folder and delete it, with no e-mail.</summary>
+    Private Shared Function Mover(ByVal source As String, ByVal dest As String) As Form1
+        Dim f = NewForm(False)
+        f.CheckBox_Copy_File.Checked = True
+        f.CheckBox_Delete_Source_File.Checked = True
+        f.ComboBox_Source_File.Text = source
+        f.ComboBox_Destination_File.Text = dest
+        Return f
+    End Function
 
     <Fact>
     Public Sub View_file_and_a_double_clicked_result_line_open_Notepad_or_Explorer()
@@ -175,14 +193,51 @@ Public Class OutsideTests
         Assert.Equal("report body", File.ReadAllText(dest & "\report.txt"))
     End Sub
 
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Move_file_waits_for_its_required_associated_file()
+        Dim folder = UserFolder("assoc")
+        Dim dest = UserFolder("assocmoved")
+        File.WriteAllText(folder & "\data.txt", "data")
+        Dim f = Mover(folder & "\data.txt", dest)
+        f.ComboBox_Required_Associated_File.Text = folder & "\data.ok"
+        Click(f.Button_Move_Email)
+        Assert.True(File.Exists(folder & "\data.txt"))
+        Assert.False(File.Exists(dest & "\data.txt"))
+        File.WriteAllText(folder & "\data.ok", "")
+        Click(f.Button_Move_Email)
+        Assert.False(File.Exists(folder & "\data.txt"))
+        Assert.Equal("data", File.ReadAllText(dest & "\data.txt"))
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Move_file_needs_both_the_age_and_the_minimum_size()
+        Dim source = UserFolder("aged") & "\file.txt"
+        Dim dest = UserFolder("agedmoved")
+        File.WriteAllText(source, "twenty-nine bytes of content.")
+        Dim f = Mover(source, dest)
+        f.NumericUpDown_Email_Hours.Value = 1
+        f.NumericUpDown_Minimum_Byte_Size.Value = 10
+        Click(f.Button_Move_Email)
+        Assert.True(File.Exists(source))
+        ' Old enough but below the minimum: still kept.
+        File.WriteAllText(source, "tiny")
+        File.SetLastWriteTime(source, Date.Now.AddHours(-2))
+        Click(f.Button_Move_Email)
+        Assert.True(File.Exists(source))
+        Assert.False(File.Exists(dest & "\file.txt"))
+        File.WriteAllText(source, "twenty-nine bytes of content.")
+        File.SetLastWriteTime(source, Date.Now.AddHours(-2))
+        Click(f.Button_Move_Email)
+        Assert.False(File.Exists(source))
+        Assert.True(File.Exists(dest & "\file.txt"))
+    End Sub
+
     <Fact>
     Public Sub FTP_downloads_and_uploads_in_either_direction_and_writes_the_log()
         Dim f = NewForm()
-        Dim remote = Path.Combine(Env("FF_FTP_DIR"), "in" & GetField(f, "gv_folder").ToString().Replace("\", "_"))
-        Directory.CreateDirectory(remote)
+        Dim remote = RemoteFolder(f, "in")
         File.WriteAllText(Path.Combine(remote, "get.txt"), "from the server")
         SetFtp(f)
-        f.ComboBox_FTP_Output_to_file.Text = SessionFile(f, "ftp.log")
         f.ComboBox_FTP_File.Text = Path.GetFileName(remote) & "\get.txt"
         f.ComboBox_Copy_FTP_File_To.Text = SessionFile(f, "got")
         Assert.Equal("Data direction = Download", f.Button_FTP_Download_Upload.Text)
@@ -215,8 +270,7 @@ Public Class OutsideTests
     <Fact>
     Public Sub FTP_add_to_list_then_list_mode_runs_each_entry()
         Dim f = NewForm()
-        Dim remote = Path.Combine(Env("FF_FTP_DIR"), "list" & GetField(f, "gv_folder").ToString().Replace("\", "_"))
-        Directory.CreateDirectory(remote)
+        Dim remote = RemoteFolder(f, "list")
         File.WriteAllText(Path.Combine(remote, "one.txt"), "one")
         File.WriteAllText(SessionFile(f, "two.txt"), "two")
         SetFtp(f)
@@ -243,6 +297,41 @@ Public Class OutsideTests
         Assert.Equal("two", File.ReadAllText(Path.Combine(remote, "two.txt")))
         Dim log = File.ReadAllText(SessionFile(f, "list.log"))
         Assert.Equal(2, log.Split({"** FTP Process ended"}, StringSplitOptions.None).Length - 1)
+    End Sub
+
+    <Fact>
+    Public Sub FTP_upload_waits_for_its_required_associated_file()
+        Dim f = NewForm()
+        Dim remote = RemoteFolder(f, "up")
+        SetFtp(f)
+        Click(f.Button_FTP_Download_Upload)
+        File.WriteAllText(SessionFile(f, "put2.txt"), "to the server")
+        f.ComboBox_FTP_File.Text = Path.GetFileName(remote)
+        f.ComboBox_Copy_FTP_File_To.Text = SessionFile(f, "put2.txt")
+        f.ComboBox_FTP_Required_Associated_File.Text = SessionFile(f, "put.ok")
+        Click(f.Button_FTP_Connect)
+        Assert.False(File.Exists(Path.Combine(remote, "put2.txt")))
+        ' An empty associated file is there all the same.
+        File.WriteAllText(SessionFile(f, "put.ok"), "")
+        Click(f.Button_FTP_Connect)
+        Assert.Equal("to the server", File.ReadAllText(Path.Combine(remote, "put2.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FTP_download_keeps_to_the_minimum_size()
+        Dim f = NewForm()
+        Dim remote = RemoteFolder(f, "min")
+        File.WriteAllText(Path.Combine(remote, "small.txt"), "twelve bytes")
+        File.WriteAllText(Path.Combine(remote, "large.txt"), New String("x"c, 200))
+        SetFtp(f)
+        f.NumericUpDown_FTP_Minimum_file_size.Value = 100
+        f.ComboBox_Copy_FTP_File_To.Text = SessionFile(f, "got")
+        f.ComboBox_FTP_File.Text = Path.GetFileName(remote) & "\small.txt"
+        Click(f.Button_FTP_Connect)
+        Assert.False(File.Exists(SessionFile(f, "got\small.txt")))
+        f.ComboBox_FTP_File.Text = Path.GetFileName(remote) & "\large.txt"
+        Click(f.Button_FTP_Connect)
+        Assert.Equal(New String("x"c, 200), File.ReadAllText(SessionFile(f, "got\large.txt")))
     End Sub
 
 End Class

@@ -172,6 +172,22 @@ Public Class ZipTests
         Assert.False(File.Exists(work & "\docs.zip"))
     End Sub
 
+    <Fact>
+    Public Sub Zip_file_needs_both_the_age_and_the_minimum_size()
+        Dim work = UserFolder("zipage")
+        File.WriteAllText(work & "\new.txt", "twenty-nine bytes of content.")
+        Dim f = NewForm()
+        f.NumericUpDown_Email_Hours.Value = 1
+        f.NumericUpDown_Minimum_Byte_Size.Value = 10
+        f.ComboBox_Source_File.Text = work & "\new.txt"
+        f.ComboBox_Destination_File.Text = work & "\new.zip"
+        Click(f.Button_Zip)
+        Assert.False(File.Exists(work & "\new.zip"))
+        File.SetLastWriteTime(work & "\new.txt", Date.Now.AddHours(-2))
+        Click(f.Button_Zip)
+        Assert.Equal(New Dictionary(Of String, String) From {{"new.txt", "twenty-nine bytes of content."}}, Entries(work & "\new.zip"))
+    End Sub
+
 End Class
 
 ''' <summary>The File tab's ISBN10, ISBN13 and Remove non numeric buttons, on the phrase and on a list file.</summary>
