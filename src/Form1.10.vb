@@ -116,10 +116,9 @@ Partial Public Class Form1
                 Sleep()
                 Try
                     If v_file_size > 150000000 Then
-                        ' Paths on Windows ignore case, so this is the same Temp.txt that is
-                        ' copied to Temp2.txt at 307.
-                        If System.IO.File.Exists("C:\FileFilter\" & gv_folder & "\temp.txt") Then
-                            System.IO.File.Delete("C:\FileFilter\" & gv_folder & "\temp.txt")
+                        ' The Temp.txt of an earlier search goes first, as it is copied to Temp2.txt at 330.
+                        If System.IO.File.Exists("C:\FileFilter\" & gv_folder & "\Temp.txt") Then
+                            System.IO.File.Delete("C:\FileFilter\" & gv_folder & "\Temp.txt")
                         End If
                         ' The second pass runs on Temp2.txt, so it must not start yet another
                         ' pass. The recursive call at 309 relies on this to end.

@@ -307,11 +307,11 @@ Public Class SearchTests
             Dim f = Searched(p, "needle")
             Assert.Equal({p, "needle at 3", "needle at 850000", "needle at 1699998"}, Results(f))
             Assert.Equal("3", f.Label_Matches_Count.Text)
-            ' Backwards the chunks are read from the end, so the lines come last first.
-            f = NewForm()
+            ' Backwards on the same form the chunks are read from the end, so the lines come last
+            ' first, and the first search's Temp.txt is not listed again.
+            Click(f.Button_Clear_Results)
             f.CheckBox_SearchBackwards.Checked = True
-            f.ComboBox_File_To_Search.Text = p
-            Search(f, "needle")
+            Search(f)
             Assert.Equal({p, "needle at 1699998", "needle at 850000", "needle at 3"}, Results(f))
         Finally
             File.Delete(p)
