@@ -187,7 +187,7 @@ Partial Public Class Form1
                             stream1.Read(buffer, 0, v_read_size)
                             ' ASCII decoding gives one char per byte. That is why string indexes
                             ' in f1 can be added to v_interval as byte offsets.
-                            MyString1.Append(System.Text.Encoding.ASCII.GetString(buffer))
+                            MyString1.Append(System.Text.Encoding.ASCII.GetString(buffer, 0, v_read_size))
                             f1 = MyString1.ToString
                             Dim line As Integer
                             Dim line_char As String
@@ -202,10 +202,10 @@ Partial Public Class Form1
                                 ' cut at the last marker so that a record is not split between two
                                 ' pages.
                                 line = (UCase(f1)).LastIndexOf(line_char, Len(f1) - 1)
-                                ' If the marker is missing (-1) or sits at index 0, the whole
-                                ' chunk is used and v_last_place stays v_read_size, so the next
-                                ' chunk starts right after this one.
-                                If line > 0 Then
+                                ' If the marker is missing (-1) or sits at index 0, or this is
+                                ' the last chunk, the whole chunk is used and v_last_place stays
+                                ' v_read_size, so the next chunk starts right after this one.
+                                If line > 0 And Not v_stopv4 Then
                                     'if line start = -1 look for the end of line characters and if greater than that then read that if not then read line start
                                     Dim line_start1 As Integer = f1.IndexOf(ControlChars.Cr, line)
                                     If line_start1 = -1 Then line_start1 = line + Len(line_char)
@@ -220,10 +220,14 @@ Partial Public Class Form1
                                 Else
                                     line_char = vbCr
                                 End If
-                                line = f1.IndexOf(line_char, Len(f1) - 1)
-                                If line > 0 Then
-                                    v_page = (Strings.Right(f1, line))
-                                    v_last_place = line
+                                ' The chunk is cut at the first start-of-record marker, matched
+                                ' regardless of case. The text before it is read again as the end
+                                ' of the next, earlier chunk, so a record is not split. The last
+                                ' chunk, which reaches the start of the file, is used whole.
+                                line = (UCase(f1)).IndexOf(line_char)
+                                If line > 0 And Not v_stopv4 Then
+                                    v_page = (Strings.Mid(f1, line + 1))
+                                    v_last_place = v_read_size - line
                                 Else
                                     v_page = (f1)
                                 End If

@@ -356,6 +356,9 @@ Partial Public Class Form1
                                                     v_field_pos = v_string_new_search_string.IndexOf(v_string_first_phrase)
                                                 End If
                                                 v_int_last_rec_pos = v_field_pos + Len(v_string_first_phrase)
+                                                ' A line without the first phrase is searched for the
+                                                ' last phrase from its start, not past its end.
+                                                If v_field_pos < 0 Then v_int_last_rec_pos = 0
                                             Else
                                                 v_field_pos = 0
                                                 v_int_last_rec_pos = 0
@@ -530,7 +533,9 @@ Partial Public Class Form1
                                         ' starts at the match.
                                         If v_int_position_new_search > 0 Then
                                             If CheckBox_Case_Sensitive.Checked = True Then
-                                                v_int_position_found = v_txt.LastIndexOf(v_string_record_start, v_int_match_field_position)
+                                                ' The marker was upper-cased, so in the original text
+                                                ' it is matched regardless of case, as the end marker is.
+                                                v_int_position_found = v_txt.LastIndexOf(v_string_record_start, v_int_match_field_position, StringComparison.OrdinalIgnoreCase)
                                             Else
                                                 v_int_position_found = v_string_upper.LastIndexOf(v_string_record_start, v_int_match_field_position)
                                             End If
@@ -907,9 +912,12 @@ Partial Public Class Form1
                                             If v_int_position_new_search > int_length_of_string_to_search Then v_int_position_new_search = int_length_of_string_to_search
 
                                             v_int_position_found = v_txt.IndexOf(ControlChars.Lf, v_int_position_new_search)
+                                            ' The last line may have no line feed; it ends at the
+                                            ' end of the text.
+                                            If v_int_position_found < 0 And v_int_position_new_search < int_length_of_string_to_search Then v_int_position_found = int_length_of_string_to_search
 
-                                            ' No further line feed means there is no further line,
-                                            ' so the loop stops early.
+                                            ' Past the end of the text there is no further line, so
+                                            ' the loop stops early.
                                             If v_int_position_found < 0 Then Exit For
 
                                             v_int_match_field_position = v_txt.IndexOf(ControlChars.Lf, v_int_position_found)

@@ -390,7 +390,8 @@ Partial Public Class Form1
         If gv_macro_play = False Or gv_macro_edit = True Then
             v_flag = True
             FD1.SelectedPath = gv_Output_To_File
-            FD1.ShowDialog()
+            ' Cancel copies nothing and opens no folder.
+            If FD1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
             v_outputpath = FD1.SelectedPath
         Else

@@ -406,6 +406,9 @@ Partial Public Class Form1
                         If CheckBox_Tab.Checked = False Then v_read_line = v_read_line.Replace(vbTab, "")
 
                         If v_state = 1 Then
+                            ' As in the second pass, the header line number counts every line
+                            ' read, blank ones included, starting at 1.
+                            v_counter = v_counter + 1
                             If v_counter = NumericUpDown_Header_Line.Value Then
                                 v_checked_header = True
                             Else

@@ -392,6 +392,8 @@ Partial Public Class Form1
         Else
 
             If gv_macro_play = False Then MsgBox("Unable to find file " & ComboBox_File_Name.Text, MsgBoxStyle.Exclamation)
+            ' Nothing was written, so the chosen file is left as it is.
+            l_next_save_file = ""
 
         End If
 
@@ -663,6 +665,8 @@ Partial Public Class Form1
 
                         l_loop_control_2 = 0
                         l_Updated = False
+                        ' A line dropped by the filter must not drop the next one as well.
+                        l_columns_ticked = True
                         l_line_count = l_C.Count - 1
 
                         If TextBox_Column3.Text <> "" Then

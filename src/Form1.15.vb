@@ -27,9 +27,9 @@ Partial Public Class Form1
 
         Do
             v_temp_item_to_use = Trim(UCase(V_Found_Reader.ReadLine))
-            ' Stored lines are trimmed before comparing, but v_item_to_use is only uppercased. An
-            ' item with leading or trailing spaces never matches its stored copy.
-            If v_temp_item_to_use = UCase(v_item_to_use) Then
+            ' Both sides are trimmed and uppercased, so an item with leading or trailing spaces
+            ' matches its stored copy.
+            If v_temp_item_to_use = Trim(UCase(v_item_to_use)) Then
                 v_print = False
                 v_exists_flag = True
             End If

@@ -48,11 +48,15 @@ Partial Public Class Form1
                 Dim v_Original_File_Name As String = GetFileName(Filedata.Name)
                 v_Position = Len(Filedata.Name)
 
-                ' The loop scans back from the end of the name for its last dot. Because GetFiles
-                ' used a "*.ext" mask, each name is expected to contain one. For "AB12.txt" it
-                ' stops at position 5.
+                ' The loop scans back from the end of the name for its last dot. For "AB12.txt" it
+                ' stops at position 5. A name without one, which the mask "*." matches, ends at
+                ' the position past its end, so its extension is empty.
                 Do
                     v_Position = v_Position - 1
+                    If v_Position < 1 Then
+                        v_Position = Len(v_Original_File_Name) + 1
+                        found = True
+                    End If
                     If (Mid(v_Original_File_Name, v_Position, 1) = ".") Then
                         found = True
                     End If
@@ -160,8 +164,13 @@ Partial Public Class Form1
                     Dim v_Original_File_Name As String = GetFileName(Filedata.Name)
                     v_Position = Len(Filedata.Name)
 
+                    ' A name without a dot has an empty extension, as in Remove_Non_Numeric_Click.
                     Do
                         v_Position = v_Position - 1
+                        If v_Position < 1 Then
+                            v_Position = Len(v_Original_File_Name) + 1
+                            found = True
+                        End If
                         If Mid(v_Original_File_Name, v_Position, 1) = "." Then
                             found = True
                         End If

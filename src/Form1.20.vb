@@ -200,13 +200,13 @@ Partial Public Class Form1
                 Do 'Keep going until EOF is hit
                     v_rtn = sr.ReadLine()
                     ' Each line is "type|name|value". A DG or other non-BU line needs three
-                    ' fields, and a BU line needs at least two. A line with fewer fields throws
-                    ' here.
+                    ' fields, and a BU line needs at least two. A blank line is passed over; any
+                    ' other line with fewer fields throws here.
                     v_array = Split(v_rtn, "|")
 
                     ' Any type other than BU or DG is treated as a control value, so new line
                     ' types must be tested before this branch.
-                    If v_array(0) <> "BU" And v_array(0) <> "DG" Then
+                    If v_array(0) <> "BU" And v_array(0) <> "DG" And v_array(0) <> "" Then
                         Macro_Assign_Value(v_array(1), v_array(2))
                     End If
                     If v_array(0) = "DG" Then

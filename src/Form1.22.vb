@@ -314,8 +314,10 @@ Partial Public Class Form1
                                 End If
                             End If
                         Catch ex As exception
-                            ' A failed copy is logged and the loop goes on with the next file.
+                            ' A failed copy is logged, its source is kept from the delete step
+                            ' below, and the loop goes on with the next file.
                             ErrorLog("Move_Email_Click", ex.Message)
+                            v_email_file_list(2, v_i) = "N"
                         End Try
                         Sleep()
                     End If

@@ -442,6 +442,7 @@ Partial Public Class Form1
             ListBox_Rename_Files.Items.Add("Directory: " & v_Start_Directory)
 
             ' Once we have created the new destination directory, we can process the existing file and create the destination file contents
+            Try
             v_sr = New StreamReader(v_XMLSplit)
 
             v_file_name_include_record_start = False
@@ -750,6 +751,14 @@ Partial Public Class Form1
                 v_sw_Index.Close()
                 v_sw_Index.Dispose()
             End If
+            Catch ex As Exception
+                ' A failed step, such as a rename or a pretty print, is listed and the open files
+                ' are closed, so the button and the working state below are reset.
+                ListBox_Rename_Files.Items.Add("Error " & ex.Message)
+                If v_sr IsNot Nothing Then v_sr.Close()
+                If v_sw IsNot Nothing Then v_sw.Close()
+                If v_sw_Index IsNot Nothing Then v_sw_Index.Close()
+            End Try
 
         End If
 

@@ -781,9 +781,10 @@ Partial Public Class Form1
                     count_lines_per_header = 1
                 End If
 
-                ' With no end marker seen, the limit is set high enough that no record reaches it.
+                ' With no end marker seen, as when a marker is empty and so matches every line,
+                ' the limit is one line and no record is padded.
                 If max_filter_end = 0 Then
-                    max_filter_end = 999999999
+                    max_filter_end = 1
                 End If
 
 
@@ -811,8 +812,8 @@ Partial Public Class Form1
 
 
                     ' Second pass: every line becomes one quoted, trimmed field, and a row is
-                    ' written at each end marker. Unlike the first pass, the markers are matched
-                    ' against the raw line, not upper-cased or trimmed.
+                    ' written at each end marker. As in the first pass, the markers are matched
+                    ' against the line upper-cased and trimmed.
                     Do
 
                         theline = ts3.ReadLine
@@ -820,14 +821,14 @@ Partial Public Class Form1
 
 
                         ' If Header record then reset the positions and end of record flag
-                        If theline.IndexOf(v_start_compare) = 0 Then
+                        If UCase(theline).Trim.IndexOf(v_start_compare) = 0 Then
                             v_position_end_of_record = 1
                             End_of_Record_Detected = False
                         End If
 
                         v_line_position = v_line_position + 1
 
-                        If theline.IndexOf(v_end_compare) = 0 Then
+                        If UCase(theline).Trim.IndexOf(v_end_compare) = 0 Then
 
                             ' Short records are padded with empty fields so the end line lands in
                             ' column max_filter_end. With a limit of 4, Start, a, End becomes

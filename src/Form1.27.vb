@@ -197,6 +197,9 @@ Partial Public Class Form1
             ' not match a line break, so a head, script or style block spread over several lines
             ' would otherwise survive.
             output = output.Replace(Chr(10), "")
+            ' The clipboard's header lines (Version:, StartHTML: ...) end where the HTML starts. A
+            ' line break put there is where the cut at the end drops the header, and only it.
+            output = output.Insert(Math.Max(output.IndexOf("<"), 0), Chr(13))
 
             ' -- removes any tabs (the code for a tab is actually 5 spaces in HTML)
             output = output.Replace(Chr(9), String.Empty)

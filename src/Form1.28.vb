@@ -381,10 +381,10 @@ Partial Public Class Form1
             Dim v_LineLength As Short
             v_HoldL = Strings.Left(v_Source, v_RStartPos - 1)
             v_LineLength = Len(v_Source)
-            ' The tail after the field is kept only when the line runs more than two characters
-            ' past the field end. Example: start 5, length 12, line length 18 gives 18 not < 18,
-            ' so the two trailing characters become one space.
-            If v_RStartPos + v_RLength + 1 < v_LineLength Then
+            ' The tail after the field is kept whenever the line reaches the field end. Example:
+            ' start 5, length 12, line length 18 keeps the two trailing characters, and line
+            ' length 16 keeps an empty tail. Only a shorter line gets one space.
+            If v_RStartPos + v_RLength - 1 <= v_LineLength Then
                 v_HoldR = Strings.Right(v_Source, v_LineLength - v_RStartPos - v_RLength + 1)
             Else
                 v_HoldR = " "

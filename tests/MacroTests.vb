@@ -226,8 +226,9 @@ Public Class MacroTests
     Public Sub A_macro_written_by_hand_drives_a_search_and_runs_a_linked_macro()
         Dim f = NewForm()
         MakeData()
+        ' A blank line in the file is passed over.
         File.WriteAllLines("C:\FileFilter\Macros\MT Hand.ffm", {
-            "CO|ComboBox_File_To_Search.Text|" & Fruit, "CO|ComboBox_List_To_Find.Text|banana",
+            "CO|ComboBox_File_To_Search.Text|" & Fruit, "CO|ComboBox_List_To_Find.Text|banana", "",
             "CH|CheckBox_Display_File_Name.Checked|False", "BU|Search_Click|"})
         File.WriteAllLines("C:\FileFilter\Macros\MT Link.ffm", {"BU|Macro_Start_Click|MT Hand"})
         Play(f, "MT Hand")
@@ -236,5 +237,9 @@ Public Class MacroTests
         Dim g = NewForm()
         Play(g, "MT Link")
         Assert.Equal({"banana split"}, Items(g.ListBox_Results))
+        ' An empty macro plays nothing and ends.
+        File.WriteAllText("C:\FileFilter\Macros\MT Empty.ffm", "")
+        Play(g, "MT Empty")
+        Assert.False(GetField(g, "gv_macro_play"))
     End Sub
 End Class

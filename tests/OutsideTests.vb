@@ -210,6 +210,17 @@ Public Class OutsideTests
     End Sub
 
     <Fact, Trait("Paths", "IoMap")>
+    Public Sub Move_file_keeps_the_source_when_the_copy_fails()
+        Dim source = UserFolder("unmoved") & "\data.txt"
+        Dim dest = UserFolder("blocked") & "\to"
+        File.WriteAllText(source, "data")
+        ' A file stands where the destination folder would be made.
+        File.WriteAllText(dest, "")
+        Click(Mover(source, dest).Button_Move_Email)
+        Assert.Equal("data", File.ReadAllText(source))
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
     Public Sub Move_file_needs_both_the_age_and_the_minimum_size()
         Dim source = UserFolder("aged") & "\file.txt"
         Dim dest = UserFolder("agedmoved")

@@ -308,6 +308,11 @@ Public Class FilterColumnTests
                                                           f.TextBox_Column1.Text = "2"
                                                           f.TextBox_Column2.Text = "4"
                                                       End Sub), 1))
+        ' A dropped line does not drop the next one when that line's first column is unticked.
+        Assert.Equal({"banana,25,080442957X"}, Filtered(2, Sub(f)
+                                                                Where(f, ">", "8", True)
+                                                                f.DataGridView_Results.Rows(0).Cells(0).Value = False
+                                                            End Sub, Nothing, {Data(2), Data(1)}))
     End Sub
 
     <Fact>

@@ -132,6 +132,10 @@ Public Class SearchTests
         f.NumericUpDown_Lines_Before.Value = 1
         Search(f, "key one")
         Assert.Equal({p, " <B> l2", "key one", " <A> l4"}, Results(f))
+        ' The last line is a line after too when no line end follows it.
+        File.WriteAllText(p, "l1" & vbCrLf & "key one" & vbCrLf & "last")
+        Search(f)
+        Assert.Equal({p, " <B> l1", "key one", " <A> last"}, Results(f))
     End Sub
 
     <Fact>
@@ -159,6 +163,13 @@ Public Class SearchTests
         Search(f, "kim")
         Assert.Equal({p, "LOG " & Date.Now.Year, "name kim", "END"}, Results(f))
         Assert.Equal("log %YYYY%", f.ComboBox_Start_Of_Record.Text)
+        ' A case-sensitive search finds a start marker written in lower case.
+        Dim q = UserFile("records2.txt", "head" & vbCrLf & "begin 1" & vbCrLf & "name bob" & vbCrLf & "end" & vbCrLf)
+        f.ComboBox_File_To_Search.Text = q
+        f.ComboBox_Start_Of_Record.Text = "begin"
+        f.CheckBox_Case_Sensitive.Checked = True
+        Search(f, "bob")
+        Assert.Equal({q, "begin 1", "name bob", "end"}, Results(f))
     End Sub
 
     <Fact>
@@ -254,6 +265,19 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub A_list_with_field_phrases_leaves_out_a_short_line_without_the_first_phrase()
+        Dim p = UserFile("fields.txt", "ab" & vbCrLf & "ab NAME=BOB;" & vbCrLf & "ab NAME=TOM;" & vbCrLf)
+        Dim f = NewForm()
+        f.ComboBox_File_To_Search.Text = p
+        f.ComboBox_Additional_Phrase.Text = "{NAME=#BOB#JIM#};"
+        Click(f.Button_Include1)
+        Click(f.Button_Include1)
+        Assert.Equal("incList", f.Button_Include1.Text)
+        Search(f, "ab")
+        Assert.Equal({p, "ab NAME=BOB;"}, Results(f))
+    End Sub
+
+    <Fact>
     Public Sub Exact_first_backwards_and_limited_matches()
         Dim p = UserFile("occurrences.txt", "apple" & vbCrLf & "apple pie" & vbCrLf & "red apple" & vbCrLf)
         Dim f = NewForm()
@@ -298,21 +322,25 @@ Public Class SearchTests
     Public Sub A_file_over_150000000_bytes_is_searched_in_chunks()
         Dim p = "C:\Work\large.txt"
         Dim line = New String("x"c, 98) & vbCrLf
+        ' The file is 169,999,675 bytes. The line at 1399998 holds byte 139,999,547, where the
+        ' last 30,000,128 bytes begin, and the last line has no line end.
         Using w As New StreamWriter(p)
             For i = 1 To 1700000
-                w.Write(If(i = 3 OrElse i = 850000 OrElse i = 1699998, "needle at " & i & vbCrLf, line))
+                w.Write(If(i = 3 OrElse i = 850000 OrElse i = 1399998 OrElse i = 1699998, "needle at " & i & vbCrLf, line))
             Next
+            w.Write("needle")
         End Using
         Try
             Dim f = Searched(p, "needle")
-            Assert.Equal({p, "needle at 3", "needle at 850000", "needle at 1699998"}, Results(f))
-            Assert.Equal("3", f.Label_Matches_Count.Text)
+            Assert.Equal({p, "needle at 3", "needle at 850000", "needle at 1399998", "needle at 1699998", "needle"}, Results(f))
+            Assert.Equal("5", f.Label_Matches_Count.Text)
             ' Backwards on the same form the chunks are read from the end, so the lines come last
-            ' first, and the first search's Temp.txt is not listed again.
+            ' first, and the first search's Temp.txt is not listed again. Each chunk starts at a
+            ' line start, so no line is split.
             Click(f.Button_Clear_Results)
             f.CheckBox_SearchBackwards.Checked = True
             Search(f)
-            Assert.Equal({p, "needle at 1699998", "needle at 850000", "needle at 3"}, Results(f))
+            Assert.Equal({p, "needle", "needle at 1699998", "needle at 1399998", "needle at 850000", "needle at 3"}, Results(f))
         Finally
             File.Delete(p)
         End Try
@@ -466,6 +494,25 @@ Public Class SearchTests
         SetField(f, "gv_macro_play", True)
         Click(f.Button_Copy_Files_To_Folder)
         Assert.False(Directory.Exists("C:\Work\shortcopy\"))
+    End Sub
+
+    <Fact>
+    Public Sub Copy_listed_files_cancelled_in_the_folder_dialog_copies_nothing()
+        Dim f = Searched(UserFile("cancel.txt", Fruit), "apple")
+        SetField(f, "gv_Output_To_File", "C:\Work\cancelcopy")
+        ' The folder dialog is answered with its own Cancel button.
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       For Each b In open.Controls.OfType(Of Button)().Where(Function(x) x.Text = "Cancel")
+                                           b.PerformClick()
+                                       Next
+                                   Next
+                               End Sub
+        timer.Start()
+        Click(f.Button_Copy_Files_To_Folder)
+        timer.Stop()
+        Assert.False(Directory.Exists("C:\Work\cancelcopy\"))
     End Sub
 
     <Fact>

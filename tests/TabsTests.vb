@@ -40,6 +40,19 @@ Public Class TabsTests
     End Sub
 
     <Fact>
+    Public Sub Grid_measures_the_header_line_of_a_separate_header_file()
+        Dim f = NewForm()
+        Dim folder = NewFolder("gridheader")
+        f.CheckBox_Comma.Checked = True
+        f.ComboBox_File_Name.Text = Write(folder, "rows.csv", "3,pear,7", "1,apple,5")
+        f.ComboBox_Header_File.Text = Write(folder, "head.csv", "", "identifier,name,qty,unit price")
+        f.NumericUpDown_Header_Line.Value = 2
+        Click(f.Button_Refresh_Listbox_Grid)
+        Assert.Equal({"Column 0  |Column 1|Column 2|Column 3", "identifier|name    |qty     |unit price", "3         |pear    |7       |"}, Items(f.ListBox_Grid).Take(3))
+        Assert.Equal(4, f.DataGridView_Results.Columns.Count)
+    End Sub
+
+    <Fact>
     Public Sub Save_to_file_writes_the_ticked_columns_with_the_header_and_quotes_then_Dequote_strips_them()
         Dim f = GridForm("save")
         Dim target = Path.Combine(WorkFolder, "save", "picked.csv")
@@ -68,6 +81,12 @@ Public Class TabsTests
         f.ComboBox_File_Name.Text = Path.Combine(WorkFolder, "save", "missing.csv")
         shown = Answering(DialogResult.OK, Sub() Click(f.Button_Refresh))
         Assert.Single(shown, Function(x) x.EndsWith("Unable to find file " & Path.Combine(WorkFolder, "save", "missing.csv")))
+        ' Saving from a missing file leaves the chosen file as it was.
+        File.WriteAllText(target, "kept")
+        f.ComboBox_File_Name.Text = Path.Combine(WorkFolder, "save", "missing.csv")
+        SetField(f, "gv_macro_play", True)
+        Click(f.Button_Save)
+        Assert.Equal("kept", File.ReadAllText(target))
     End Sub
 
     <Fact>
@@ -96,6 +115,23 @@ Public Class TabsTests
     End Sub
 
     <Fact>
+    Public Sub Convert_to_columns_without_a_label_char_puts_each_line_of_a_record_in_its_column()
+        Dim f = NewForm()
+        Dim data = Write(NewFolder("convertlines"), "records.txt", "start", "a", "end", "start", "b", "c", "end")
+        f.ComboBox_File_Name.Text = data
+        f.ComboBox_Filter_Start_Of_Record.Text = "start"
+        f.ComboBox_Filter_End_Of_Record.Text = "end"
+        Click(f.Button_Filter_Convert_To_Columns)
+        Assert.Equal({"""start""|""a""||""end""", """start""|""b""|""c""|""end"""}, File.ReadAllLines(SessionFile(f, "ColumnData.csv")))
+        ' With no markers each line is a record of its own.
+        f.ComboBox_File_Name.Text = data
+        f.ComboBox_Filter_Start_Of_Record.Text = ""
+        f.ComboBox_Filter_End_Of_Record.Text = ""
+        Click(f.Button_Filter_Convert_To_Columns)
+        Assert.Equal({"""start""", """a""", """end""", """start""", """b""", """c""", """end"""}, File.ReadAllLines(SessionFile(f, "ColumnData.csv")))
+    End Sub
+
+    <Fact>
     Public Sub Sort_grid_sorts_the_rows_below_the_labels_and_the_header()
         Dim f = GridForm("sort")
         Click(f.Button_Filter_Sort_Grid)
@@ -117,6 +153,22 @@ Public Class TabsTests
         Clipboard.Clear()
         Click(f.Button_Copy_Listbox_Grid_To_Clipboard)
         Assert.Equal("b       |2" & Environment.NewLine & "a       |1", Clipboard.GetText())
+    End Sub
+
+    <Fact>
+    Public Sub Paste_of_HTML_keeps_the_text_before_its_first_line_break()
+        Dim f = NewForm()
+        Dim pasted = Function(fragment As String) As String()
+                         Dim data As New DataObject()
+                         data.SetData(DataFormats.Html, "Version:0.9" & vbCrLf & "StartHTML:0000000105" & vbCrLf & "EndHTML:0000000199" & vbCrLf & "StartFragment:0000000141" & vbCrLf & "EndFragment:0000000163" & vbCrLf &
+                                      "<html><body>" & vbCrLf & "<!--StartFragment-->" & fragment & "<!--EndFragment-->" & vbCrLf & "</body></html>")
+                         data.SetData(DataFormats.Text, "text")
+                         Clipboard.SetDataObject(data)
+                         Assert.Empty(Answering(DialogResult.OK, Sub() Click(f.Button_Paste_Clip_Board_To_Listbox_Grid)))
+                         Return File.ReadAllLines(SessionFile(f, "FilterPasted.txt"))
+                     End Function
+        Assert.Equal({"", "pear 7"}, pasted("<b>pear</b> 7"))
+        Assert.Equal({"", "fruit", "pear 7"}, pasted("<b>fruit</b><br>pear 7"))
     End Sub
 
     <Fact>
@@ -199,6 +251,13 @@ Public Class TabsTests
         f.TextBox_Rename_To_File_Suffix_Types.Text = "*.*"
         Click(f.Button_Change_File_Suffix_Types)
         Assert.Equal({"a.bak", "b.bak", "c.log"}, Names(folder))
+        ' An empty type box gives the mask "*.", which takes a name without a dot.
+        Write(folder, "readme", "r")
+        f.TextBox_Rename_From_File_Suffix_Types.Text = ""
+        f.TextBox_Rename_To_File_Suffix_Types.Text = "txt"
+        Click(f.Button_Change_File_Suffix_Types)
+        Assert.Equal({"Renamed: readme    To: readme.txt"}, Renaming(f))
+        Assert.Equal({"a.bak", "b.bak", "c.log", "readme.txt"}, Names(folder))
     End Sub
 
     <Fact, Trait("Paths", "IoMap")>
@@ -218,6 +277,10 @@ Public Class TabsTests
         Assert.Equal(1, list.Count(Function(x) x.StartsWith("Failed: ") AndAlso x.EndsWith("    To: 12.TXT")))
         Assert.Equal({"12.TXT", "34.txt", "Q5.log", "XY.txt"}, Names(folder).Where(Function(x) Not x.EndsWith("12.txt")))
         Assert.Equal(5, Names(folder).Length)
+        Write(folder, "EF56", "e")
+        f.TextBox_Rename_File_Suffix_Types.Text = ""
+        Click(f.Button_Preview_Rmove_Non_Numeric)
+        Assert.Equal({"Rename: EF56    To: 56"}, Renaming(f))
     End Sub
 
     <Fact, Trait("Paths", "IoMap")>
@@ -292,6 +355,26 @@ Public Class TabsTests
         Click(f.Button_Split_A_File_File)
         Assert.Equal(30, File.ReadAllLines(Path.Combine(pieces, "00002.dat")).Length)
         Assert.Contains("The procedure was stopped early as the total records reached the requested maximum record count of 5 records", Items(f.ListBox_Rename_Files))
+    End Sub
+
+    <Fact, Trait("Paths", "IoMap")>
+    Public Sub Split_a_file_with_record_ids_in_the_piece_names_lists_a_failed_rename_and_shows_its_button_again()
+        Dim f = NewForm(False)
+        Dim folder = NewFolder("split-ids")
+        f.NumericUpDown_Split_A_File_File_Stop_At.Value = 20
+        f.NumericUpDown_Split_A_File_File_Lines.Value = 2
+        Write(folder, "ids.txt", "id=A1;x", "id=A2;y", "id=2020/01/05;z")
+        f.TextBox_Directory_Name.Text = folder
+        f.TextBox_Split_A_File_Name.Text = "ids.txt"
+        f.CheckBox_Split_A_File_Use_Record_Start_In_File_Name.Checked = True
+        f.ComboBox_Split_A_File_Record_Label.Text = "id="
+        f.TextBox_Split_A_File_End_Character.Text = ";"
+        Click(f.Button_Split_A_File_File)
+        ' The second piece's name would hold the "/" of its date, so its rename fails.
+        Assert.Equal({"00001^A1^A2^.txt", "00002.txt"}, Names(Path.Combine(folder, "SplitFile^ids")))
+        Assert.StartsWith("Error ", Items(f.ListBox_Rename_Files).Last())
+        Assert.True(Shown(f.Button_Split_A_File_File))
+        Assert.False(Shown(f.TextBox_Working_Renaming))
     End Sub
 
 #End Region
@@ -389,6 +472,15 @@ Public Class TabsTests
         Assert.Equal(source.Take(2), result.Take(2))
         Assert.Equal("19", f.Label_Edit_ChangesCount.Text)
         Assert.Equal(f.ComboBox_Edit_FileToSearch.Text, f.ComboBox_Edit_FileToSearch.Items(0))
+    End Sub
+
+    <Fact>
+    Public Sub Run_checks_keeps_the_characters_after_a_field_and_adds_none_at_a_line_end()
+        Dim f = NewForm()
+        f.ComboBox_Edit_FileToSearch.Text = Write(NewFolder("edit-tail"), "tail.txt", "TLR 9999999999 999999999999", "TOTA999999999999XY")
+        Click(f.Button_Edit_RunChecks)
+        Dim result = f.RichTextBox_Edit_Output.Text.Split(ChrW(10)).Select(Function(x) x.TrimEnd(ChrW(13))).ToArray()
+        Assert.Equal({"TLR 0000000000 000000000000", "TOTA000000000000XY"}, result.Take(2))
     End Sub
 
 #End Region
