@@ -495,7 +495,7 @@ Partial Public Class Form1
         With New System.IO.StreamWriter(System.IO.File.OpenWrite(v_file_to_search2))
             Dim ElementNameBuilder As New System.Text.StringBuilder
             Dim OutputLine As New System.Text.StringBuilder
-            Dim x As New FileStream(v_file_to_search, FileMode.Open)
+            Dim x As New FileStream(v_file_to_search, FileMode.Open, FileAccess.Read)
             Dim CurrentBlock As String
             Using x 'as system.io.filestream
                 x.Position = 0

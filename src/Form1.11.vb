@@ -549,6 +549,9 @@ Partial Public Class Form1
                                         v_int_original_match_position = v_int_position_found - 1
 
                                         v_int_match_field_position = v_txt.IndexOf(ControlChars.Lf, v_int_position_found)
+                                        ' A record start on the last line, with no line feed after
+                                        ' it, ends at the end of the text.
+                                        If v_int_match_field_position < v_int_position_found Then v_int_match_field_position = int_length_of_string_to_search
 
                                         If CheckBox_Do_Not_Display_Found_Line.Checked = False Then
                                             If CheckBox_RecStart_RecEnd_Labels.Checked = True Then
@@ -570,7 +573,9 @@ Partial Public Class Form1
                                             ' Display the lines before the found record.
                                             '****************************************************************************************
                                             If NumericUpDown_Lines_Before.Value > 0 Then
-                                                v_int_lines_before_temp = v_int_position_found
+                                                ' The walk counts from the 1-based start of the line
+                                                ' holding the marker, as TrimString leaves a line start.
+                                                v_int_lines_before_temp = v_txt.LastIndexOf(ControlChars.Lf, v_int_position_found) + 2
                                                 int_counter_lines_before_in_array = 0
                                                 ' Convert.ToInt16 requires the lines-before count to
                                                 ' fit in Int16.
@@ -786,10 +791,10 @@ Partial Public Class Form1
 
                                     End If
 
-                                    ' These lines-before steps run only when no start marker is
+                                    ' These lines-before steps run only when no record marker is
                                     ' typed. Record mode prints its own lines before the record
                                     ' start.
-                                    If NumericUpDown_Lines_Before.Value > 0 And ComboBox_Start_Of_Record.Text = "" Then
+                                    If NumericUpDown_Lines_Before.Value > 0 And v_string_record_start = "" Then
                                         v_int_lines_before_temp = v_int_position_found
                                         int_counter_lines_before_in_array = 0
                                         For int_counter1 = 1 To Convert.ToInt16(NumericUpDown_Lines_Before.Value)

@@ -216,16 +216,16 @@ Partial Public Class Form1
     End Sub
     ''' <summary>
     ''' Entries are separated by CRLF. The caret is moved to the start of the new entry, which is
-    ''' the old length + 2; for an old text of length 3 that is 5. The first entry leaves the caret
-    ''' alone.
+    ''' the length of the text once the line break is in it (the rich text box may keep the break
+    ''' as one character). The first entry leaves the caret alone.
     ''' </summary>
     Private Sub AddToScratchPad(ByVal v_txt As String)
         If v_txt = "" Then Exit Sub
 
         Dim v_length As Integer
         If Form_ScratchPad.RichTextBox_ScratchPad.Text <> "" Then
-            v_length = Len(Form_ScratchPad.RichTextBox_ScratchPad.Text) + 2
             Form_ScratchPad.RichTextBox_ScratchPad.Text = Form_ScratchPad.RichTextBox_ScratchPad.Text + vbCrLf
+            v_length = Len(Form_ScratchPad.RichTextBox_ScratchPad.Text)
         End If
 
         Form_ScratchPad.RichTextBox_ScratchPad.Text = Form_ScratchPad.RichTextBox_ScratchPad.Text + v_txt

@@ -140,6 +140,9 @@ Partial Public Class Form1
             readStream = New StreamReader(ComboBox_File_Name.Text)
 
             v_read_line = readStream.ReadLine
+            ' An empty file gives Nothing here; it is taken as an empty template, so it produces
+            ' one blank output line as in MultiSpaceCheck.
+            If v_read_line Is Nothing Then v_read_line = ""
             ' Tabs are removed from the template before measuring, but data lines keep theirs, so
             ' a tab in a data line takes up one width position.
             v_read_line = v_read_line.Replace(vbTab, "")
@@ -224,15 +227,18 @@ Partial Public Class Form1
                     End If
                 Loop Until readStream.EndOfStream = True
                 writeStream.Close()
-                ' Only cleared when the whole copy finishes; any failure is swallowed by the Catch
-                ' and the box stays as it was.
+                ' Only cleared when the whole copy finishes; on a failure the Catch shows it, the
+                ' box stays as it was and the grid is reloaded from the source file.
                 CheckBox_Quotes.Checked = False
-            Catch
-
+            Catch ex As Exception
+                If writeStream IsNot Nothing Then writeStream.Close()
+                ErrorLog("Dequote_Click", ex.Message)
+                MessageBox.Show(ex.Message, "Unable to De-quote", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                v_file_out = ComboBox_File_Name.Text
             End Try
             readStream.Close()
 
-            ' The grid is reloaded from the dequoted copy.
+            ' The grid is reloaded from the dequoted copy, or from the source after a failure.
             ComboBox_File_Name.Text = v_file_out
             Refresh_Listbox_Grid()
         Else

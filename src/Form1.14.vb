@@ -846,7 +846,8 @@ Partial Public Class Form1
                 Dim l_next_line As New ArrayList
                 Dim l_next_line_temp(2) As String
                 Dim l_final_line(2) As String
-                Dim l_previous_field As String = ""
+                ' "¬" splits the keys, so no key's value equals it, not even a blank one.
+                Dim l_previous_field As String = "¬"
                 Dim l_dups As Integer
                 Dim l_dups_last As Integer
                 Dim ca_dups() As String
@@ -863,7 +864,7 @@ Partial Public Class Form1
 
                     Else
 
-                        l_next_line_temp(0) = ""
+                        l_next_line_temp(0) = "¬"
 
                     End If
 
@@ -873,7 +874,7 @@ Partial Public Class Form1
 
                     Else
 
-                        l_final_line(0) = ""
+                        l_final_line(0) = "¬"
 
                     End If
 

@@ -406,6 +406,10 @@ Partial Public Class Form1
     Private Sub Button_Refresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Refresh.Click
         'Special check and pause for add column macro play
         If CheckBox_Filter_Add_Column.Checked = True AndAlso (gv_macro_play = False Or gv_macro_edit = True) Then
+            ' The flag is reset before the wait, not after it: each add-column refresh still waits
+            ' for its header, and a second Refresh click during this wait, ended by the same
+            ' header, no longer clears it before this wait has seen it.
+            gv_new_column_header = False
             'Check for header then popup on the working display panel or pre-set the setting
             If NumericUpDown_Header_Line.Value > 0 Then
                 GroupBox_New_Column_Header.Visible = True
@@ -424,9 +428,6 @@ Partial Public Class Form1
                 Sleep()
                 Thread.Sleep(50)
             Loop Until gv_new_column_header = True
-            ' The flag is reset so the next add-column refresh waits again instead of passing
-            ' straight through.
-            gv_new_column_header = False
             GroupBox_New_Column_Header.Visible = False
         End If
 
@@ -747,7 +748,8 @@ Partial Public Class Form1
                 v_directory_name = v_directory_name + "\"
             End If
             ListBox_Rename_Files.Items.Add("Directory: " + v_directory_name)
-            Do
+            ' The end is tested before each line, so an empty lookup file gives no line to split.
+            Do Until aread_file.EndOfStream
                 in_file_name = ""
                 out_file_name = ""
                 v_in_file_name_append = ""
@@ -802,7 +804,7 @@ Partial Public Class Form1
 
                 End If
                 Sleep()
-            Loop Until aread_file.EndOfStream
+            Loop
             aread_file.Close()
             ' The Rename button reappears only after a full pass. Dropping a new lookup file hides
             ' it again, so a preview comes before a real rename.

@@ -245,8 +245,13 @@ Partial Public Class Form1
                 Dim v_Original_File_Name As String = GetFileName(Filedata.Name)
                 v_Position = Len(Filedata.Name)
 
+                ' A name without a dot has an empty extension, as in Remove_Non_Numeric_Click.
                 Do
                     v_Position = v_Position - 1
+                    If v_Position < 1 Then
+                        v_Position = Len(v_Original_File_Name) + 1
+                        found = True
+                    End If
                     If Mid(v_Original_File_Name, v_Position, 1) = "." Then
                         found = True
                     End If

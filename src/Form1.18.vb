@@ -18,6 +18,8 @@ Partial Public Class Form1
         ' The writer appends, so lines already in NewMacro.ffm are kept and each call adds a full
         ' set after them. The file is created if it is absent, but the folder must already exist.
         sw = New StreamWriter(strFileNameOutput, True)
+        ' The Finally closes the file when a setting throws as well.
+        Try
 
         ' The value is written as is after the second |, and it may itself contain | characters.
         sw.Write("CO|ComboBox_File_To_Search.Text|" & ComboBox_File_To_Search.Text)
@@ -153,10 +155,10 @@ Partial Public Class Form1
 
         ' The date is stored as a day offset from today, not as a fixed date, so a replayed macro
         ' moves with the calendar. For example, a start date 7 days before today is written as -7.
-        ' CInt rounds any fractional part left by a time of day. With CheckBox_Use_Date cleared, 0
-        ' is written.
+        ' The picker's time of day is dropped, so any time today gives 0. With CheckBox_Use_Date
+        ' cleared, 0 is written.
         If CheckBox_Use_Date.Checked = True Then
-            Days = CInt((DateTimePicker_Start.Value - System.DateTime.Today).TotalDays)
+            Days = CInt((DateTimePicker_Start.Value.Date - System.DateTime.Today).TotalDays)
         Else
             Days = 0
         End If
@@ -165,7 +167,7 @@ Partial Public Class Form1
         sw.WriteLine()
 
         If CheckBox_Use_Date.Checked = True Then
-            Days = CInt((DateTimePicker_End.Value - System.DateTime.Today).TotalDays)
+            Days = CInt((DateTimePicker_End.Value.Date - System.DateTime.Today).TotalDays)
         Else
             Days = 0
         End If
@@ -426,8 +428,10 @@ Partial Public Class Form1
         sw.Write("TB|Button_FTP_Download_Upload.Text|" & Button_FTP_Download_Upload.Text)
         sw.WriteLine()
 
+        Finally
         ' Closing the writer flushes the buffered lines to the file.
         sw.Close()
+        End Try
     End Sub
 
 End Class

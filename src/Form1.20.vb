@@ -197,6 +197,8 @@ Partial Public Class Form1
             ' A missing file is skipped without a message. The flags below are still cleared.
             If File.Exists(v_macro_file) = True Then
                 sr = New StreamReader(v_macro_file, True)
+                ' The Finally closes the file when a line throws as well.
+                Try
                 Do 'Keep going until EOF is hit
                     v_rtn = sr.ReadLine()
                     ' Each line is "type|name|value". A DG or other non-BU line needs three
@@ -368,7 +370,9 @@ Partial Public Class Form1
 
                 Loop Until sr.EndOfStream
 
+                Finally
                 sr.Close()
+                End Try
 
             End If
         End If

@@ -446,7 +446,7 @@ Partial Public Class Form1
         Dim v_file_can_be_output As Boolean = True
         Dim v_file_can_be_processed As Boolean = True
 
-        If File.Exists(v_source_file) And v_file_can_be_processed Then
+        If (File.Exists(v_source_file) Or Directory.Exists(v_source_file)) And v_file_can_be_processed Then
 
             If File.Exists(v_source_file) Then
                 Dim fileObjInfo As New FileInfo(v_source_file)

@@ -181,10 +181,10 @@ Partial Public Class Form1
                       v_email_time_span = Convert.ToInt32(v_email_time_span + (Me.NumericUpDown_Email_Hours.Value * 60))
                       v_email_time_span = Convert.ToInt32(v_email_time_span + Me.NumericUpDown_Email_Minutes.Value)
                       ' Once the file and the required associated file both exist, the email flag
-                      ' starts as true. Only the size rules below can clear it.
+                      ' starts as true. The age and size rules below can clear it.
                       v_must_send_email = true
-                      ' A file not yet older than the limit clears only the copy/delete flag. The
-                      ' email flag is left as set above.
+                      ' A file not yet older than the limit clears both the copy/delete flag and
+                      ' the email flag.
                       If v_email_time_span > 0
                           If v_Time_Difference.TotalMinutes > v_email_time_span
                               v_Send_Email = true
@@ -193,16 +193,18 @@ Partial Public Class Form1
                               End If
                           Else
                               v_Send_Email = False
+                              v_must_send_email = False
                           End If
                       End If
 
                       ' Size rules apply only when a minimum is set. A file below the minimum clears
-                      ' the copy/delete flag; meeting it leaves the age test's answer.
+                      ' the copy/delete flag; meeting it leaves the age test's answer. The email
+                      ' rules apply only to a file old enough.
                       If NumericUpDown_Minimum_Byte_Size.Value > 0
                           If v_email_size < NumericUpDown_Minimum_Byte_Size.Value Then
                               v_Send_Email = False
                           End If
-                          If CheckBox_Send_An_Email.Checked
+                          If CheckBox_Send_An_Email.Checked AndAlso v_must_send_email
                               ' When "email if below minimum" is unchecked, the email goes out at
                               ' or above the minimum. When it is checked, the email goes out only
                               ' below it.
@@ -600,9 +602,9 @@ Partial Public Class Form1
                 Do
                     v_filesize_text = UCase(sr.ReadLine)
                     If v_filesize_text.IndexOf(v_RemoteFile) > -1
-                    ' The size is taken from a fixed column of that line, and that text must
-                    ' convert to a number. If no line matches, the result stays -1.
-                    v_filesize = Mid(v_filesize_text, 34, 11)
+                    ' The size is the fifth field of that line, wherever the owner and group
+                    ' names put it. If no line matches, the result stays -1.
+                    v_filesize = v_filesize_text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(4)
                     Exit Do
                     End If
                 Loop Until sr.EndOfStream

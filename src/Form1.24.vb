@@ -306,7 +306,7 @@ Partial Public Class Form1
         Dim v_Header_Count As Integer
         Dim l_StringLen As Short
         Dim v_line_Count As Integer
-        Dim v_file_name_include_length As Short
+        Dim v_file_name_include_length As Integer
         Dim v_File_Path As String
         Dim v_File_To_Open As String
         Dim ReadLine As String
@@ -315,7 +315,7 @@ Partial Public Class Form1
         Dim v_Record_End_Check As String
         Dim v_Rename_Contents As Short
         Dim v_All_Data As String
-        Dim v_check_position As Short
+        Dim v_check_position As Integer
         Dim v_latest_record As String
         Dim v_earliest_record As String
         Dim v_Check_Data As String
@@ -768,11 +768,11 @@ Partial Public Class Form1
         Working_RenamingOff()
 
     End Sub
-    Private Function PickOutRecordData(ByRef v_ReadLine As String, ByRef v_StartPos As Short)
+    Private Function PickOutRecordData(ByRef v_ReadLine As String, ByRef v_StartPos As Integer)
 
         ' We have a value in the line that represents the ID field of each record. Let's extract and use this data here
         PickOutRecordData = ""
-        Dim i_ControlOnePos As Short = 0
+        Dim i_ControlOnePos As Integer = 0
 
         Try
             If v_StartPos > -1 Then

@@ -159,9 +159,9 @@ Partial Public Class Form1
     ''' <summary>
     ''' Extracts the archive v_FromFile into the folder v_ToFolder. The folder created below is
     ''' taken from ComboBox_Destination_File, not from v_ToFolder. Button_Unzip is hidden here and
-    ''' only the caller shows it again.
+    ''' only the caller shows it again. Returns True only when the archive's items were copied.
     ''' </summary>
-    Public Sub UnZip(ByRef v_FromFile As Object, ByRef v_ToFolder As Object)
+    Public Function UnZip(ByRef v_FromFile As Object, ByRef v_ToFolder As Object) As Boolean
         Dim ToFolder As String
         Dim FromFile As String
         Dim Check_File_Date As Object
@@ -211,6 +211,7 @@ Partial Public Class Form1
                     oShell2.NameSpace(v_ToFolder).CopyHere(srcFolder.Items, TheSpinCount)
 
                     Sleep()
+                    UnZip = True
 
                 End If
 
@@ -222,7 +223,7 @@ Partial Public Class Form1
         End If
 
 
-    End Sub
+    End Function
     Private Sub Button_Unzip_Click(sender As Object, e As EventArgs) Handles Button_Unzip.Click
         If gv_macro_record = True Then
             Macro_Output_Button("Unzip_Click")
@@ -283,11 +284,11 @@ Partial Public Class Form1
             ComboBox_Destination_File.Text = a_path_details(0) + a_path_details(1)
             Destination_File_Name = ReturnCorrectFileName(ComboBox_Destination_File.Text)
 
-            UnZip(Source_File_Name, Destination_File_Name)
+            Dim Unzipped As Boolean = UnZip(Source_File_Name, Destination_File_Name)
 
-            ' The delete runs whenever the box is checked, including when UnZip skipped the copy
-            ' or logged an error.
-            If CheckBox_Delete_Source_File.Checked = True Then
+            ' The delete runs only when the box is checked and UnZip copied the archive's items,
+            ' not when it skipped the copy or logged an error.
+            If CheckBox_Delete_Source_File.Checked = True And Unzipped Then
                 File.Delete(Source_File_Name)
             End If
         End If
@@ -861,10 +862,15 @@ Partial Public Class Form1
                 Finally
                     stringX = Nothing
 
-                    ts3.Close()
-                    ts3.Dispose()
-                    ts2.Close()
-                    ts2.Dispose()
+                    ' ts2, and ts3 when the first pass was skipped, are Nothing if opening failed.
+                    If ts3 IsNot Nothing Then
+                        ts3.Close()
+                        ts3.Dispose()
+                    End If
+                    If ts2 IsNot Nothing Then
+                        ts2.Close()
+                        ts2.Dispose()
+                    End If
 
                 End Try
 

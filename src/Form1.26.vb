@@ -68,10 +68,14 @@ Partial Public Class Form1
 
         v_Look_For_End_Column_Char = False
 
+        ' The Finally below closes both files also when a line fails to parse.
+        Try
         Do
 
             Dim lineOfData As String = v_StreamReader_Source.ReadLine
             'Get a line from the file
+            ' An empty file gives Nothing, taken as an empty line.
+            If lineOfData Is Nothing Then lineOfData = ""
 
 
             v_Line_Length = Len(lineOfData)
@@ -303,10 +307,12 @@ Partial Public Class Form1
 
         Loop Until v_StreamReader_Source.EndOfStream
 
+        Finally
         v_StreamReader_Source.Close()
         v_StreamWriter_Destination.Close()
         v_StreamReader_Source.Dispose()
         v_StreamWriter_Destination.Dispose()
+        End Try
 
         ' The caller continues on the flattened file. Records end at the marker line, and records
         ' start at the upper-cased first tag name captured above.

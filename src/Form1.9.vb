@@ -337,12 +337,12 @@ Partial Public Class Form1
                                 v_sr_index = New StreamReader(v_index_file)
                                 v_sr_data = New StreamReader(v_file.FullName)
 
-                                'find the file name and get the length of the 1st line
+                                'find the file name (the 1st line)
                                 v_file_name_in_line = v_sr_data.ReadLine
 
-                                ' Matching starts at the first line's length plus 2; a
-                                ' 10-character first line gives offset 12.
-                                v_file_size_2 = Len(v_file_name_in_line) + 2
+                                ' The text read below starts after the first line, so matching
+                                ' starts at its offset 0.
+                                v_file_size_2 = 0
 
                                 Try
 
@@ -377,9 +377,10 @@ Partial Public Class Form1
                                                 v_left = Mid(v_text, v_loc + 1, 1 + v_cr - v_loc)
                                                 v_info2 = v_left.Split("|")
 
-                                                ' Only an exact word before "|" counts, so looking
-                                                ' for CAT skips a "CATALOG|..." line.
-                                                If v_f_total = v_info2(0) Then
+                                                ' Only an exact word before "|" at a line start
+                                                ' counts, so looking for CAT skips a "CATALOG|..."
+                                                ' and a "BOBCAT|..." line.
+                                                If v_f_total = v_info2(0) And (v_loc = 0 OrElse v_text.Chars(v_loc - 1) = ControlChars.Lf) Then
                                                     v_file_locn = CInt(v_info2(1))
                                                     ' Each entry starts with "|", so the split below
                                                     ' leaves an empty element 0 and the loop starts at

@@ -79,6 +79,8 @@ Public Class MacroTests
                                                     f.NumericUpDown_Trim.Value = 3
                                                     f.CheckBox_CountData.Checked = True
                                                     f.ComboBox_CountDataBy.Text = "sort by count"
+                                                    f.DateTimePicker_Start.Value = Date.Today.AddHours(15)
+                                                    f.DateTimePicker_End.Value = Date.Today.AddDays(2).AddHours(15)
                                                     Click(f.Button_Clear_Results)
                                                 End Sub)
         Assert.Equal({"BU|Search_Click|", "BU|Clear_Results_Click|"}, Steps("MT Trim"))
@@ -86,6 +88,9 @@ Public Class MacroTests
         Assert.Contains("CH|CheckBox_Trim.Checked|True", lines)
         Assert.Contains("CH|CheckBox_CountData.Checked.Checked|True", lines)
         Assert.Contains("CO|ComboBox_CountDataBy.Text|sort by count", lines)
+        ' The picked dates are kept as whole days from today, whatever their time of day.
+        Assert.Contains("DA|DateTimePicker_End.Value|2", lines)
+        Assert.DoesNotContain("DA|DateTimePicker_Start.Value|1", lines)
 
         Dim g = NewForm()
         Play(g, "MT Trim")
@@ -94,6 +99,7 @@ Public Class MacroTests
         Assert.Equal(3D, g.NumericUpDown_Trim.Value)
         Assert.True(g.CheckBox_CountData.Checked)
         Assert.Equal("sort by count", g.ComboBox_CountDataBy.Text)
+        Assert.Equal(Date.Today.AddDays(2), g.DateTimePicker_End.Value.Date)
         ' The search ran and the recorded Clear results step emptied the list after it.
         Assert.Equal(0, g.ListBox_Results.Items.Count)
         Assert.Equal("0", g.Label_Matches_Count.Text)

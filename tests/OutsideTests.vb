@@ -184,13 +184,17 @@ Public Class OutsideTests
         Assert.Equal("report body", File.ReadAllText(dest & "\report.txt"))
         Assert.False(File.Exists(source))
 
-        ' A file younger than the age limit is neither copied nor deleted.
+        ' A file younger than the age limit is neither copied nor deleted, nor e-mailed.
         File.WriteAllText(source, "new")
         f.ComboBox_Email_Subject.Text = "Young " & mark
         Click(f.Button_Move_Email)
-        Received("Young " & mark)
         Assert.True(File.Exists(source))
         Assert.Equal("report body", File.ReadAllText(dest & "\report.txt"))
+        File.SetLastWriteTime(source, Date.Now.AddHours(-1))
+        f.ComboBox_Email_Subject.Text = "Aged " & mark
+        Click(f.Button_Move_Email)
+        Received("Aged " & mark)
+        Assert.DoesNotContain("Subject: Young " & mark, File.ReadAllText(Env("FF_SMTP_LOG")))
     End Sub
 
     <Fact, Trait("Paths", "IoMap")>
@@ -331,10 +335,15 @@ Public Class OutsideTests
     <Fact>
     Public Sub FTP_download_keeps_to_the_minimum_size()
         Dim f = NewForm()
-        Dim remote = RemoteFolder(f, "min")
+        Downloads_only_the_large_file(f, RemoteFolder(f, "min"), Nothing)
+    End Sub
+
+    ''' <summary>Downloads a 12-byte and a 200-byte file with a minimum size of 100 (from the given server address, if any).</summary>
+    Private Sub Downloads_only_the_large_file(ByVal f As Form1, ByVal remote As String, ByVal url As String)
         File.WriteAllText(Path.Combine(remote, "small.txt"), "twelve bytes")
         File.WriteAllText(Path.Combine(remote, "large.txt"), New String("x"c, 200))
         SetFtp(f)
+        If url IsNot Nothing Then f.TextBox_FTP_URL.Text = url
         f.NumericUpDown_FTP_Minimum_file_size.Value = 100
         f.ComboBox_Copy_FTP_File_To.Text = SessionFile(f, "got")
         f.ComboBox_FTP_File.Text = Path.GetFileName(remote) & "\small.txt"
@@ -343,6 +352,32 @@ Public Class OutsideTests
         f.ComboBox_FTP_File.Text = Path.GetFileName(remote) & "\large.txt"
         Click(f.Button_FTP_Connect)
         Assert.Equal(New String("x"c, 200), File.ReadAllText(SessionFile(f, "got\large.txt")))
+    End Sub
+
+    <Fact>
+    Public Sub FTP_download_keeps_to_the_minimum_size_on_a_server_without_SIZE()
+        Dim f = NewForm()
+        ' pyftpdlib as it comes answers no SIZE in ASCII mode, so the size comes from its listing.
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim port = CType(free.LocalEndpoint, Net.IPEndPoint).Port
+        free.Stop()
+        Using server = Process.Start(New ProcessStartInfo("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p " & port & " -u " & Env("FF_FTP_USER") & " -P " & Env("FF_FTP_PASS") & " -d " & Env("FF_FTP_DIR")) With {.UseShellExecute = False, .RedirectStandardError = True})
+            Try
+                For i = 1 To 100
+                    Try
+                        Using New Net.Sockets.TcpClient("127.0.0.1", port)
+                        End Using
+                        Exit For
+                    Catch ex As Net.Sockets.SocketException
+                        Thread.Sleep(100)
+                    End Try
+                Next
+                Downloads_only_the_large_file(f, RemoteFolder(f, "nosize"), "127.0.0.1:" & port)
+            Finally
+                server.Kill()
+            End Try
+        End Using
     End Sub
 
 End Class

@@ -173,6 +173,33 @@ Public Class ZipTests
     End Sub
 
     <Fact>
+    Public Sub Unzip_file_keeps_the_archive_when_nothing_was_extracted()
+        Dim work = UserFolder("unzipkept")
+        File.WriteAllText(work & "\a.txt", "alpha")
+        Using archive = Compression.ZipFile.Open(work & "\new.zip", Compression.ZipArchiveMode.Create)
+            Compression.ZipFileExtensions.CreateEntryFromFile(archive, work & "\a.txt", "a.txt")
+        End Using
+        File.WriteAllText(work & "\bad.zip", "not an archive")
+        Dim f = NewForm()
+        f.CheckBox_Delete_Source_File.Checked = True
+        ' A damaged archive.
+        f.ComboBox_Source_File.Text = work & "\bad.zip"
+        f.ComboBox_Destination_File.Text = work & "\out"
+        Click(f.Button_Unzip)
+        Assert.True(File.Exists(work & "\bad.zip"))
+        ' An archive younger than the age limit.
+        f.NumericUpDown_Email_Hours.Value = 1
+        f.ComboBox_Source_File.Text = work & "\new.zip"
+        Click(f.Button_Unzip)
+        Assert.False(File.Exists(work & "\out\a.txt"))
+        Assert.True(File.Exists(work & "\new.zip"))
+        File.SetLastWriteTime(work & "\new.zip", Date.Now.AddHours(-2))
+        Click(f.Button_Unzip)
+        Assert.Equal("alpha", File.ReadAllText(work & "\out\a.txt"))
+        Assert.False(File.Exists(work & "\new.zip"))
+    End Sub
+
+    <Fact>
     Public Sub Zip_file_needs_both_the_age_and_the_minimum_size()
         Dim work = UserFolder("zipage")
         File.WriteAllText(work & "\new.txt", "twenty-nine bytes of content.")
@@ -411,6 +438,9 @@ Public Class FilterColumnTests
     Public Sub Remove_duplicates_keeps_the_first_and_List_duplicates_shows_them()
         Dim f As Form1 = Nothing
         Assert.Equal({"A1,apple,10,0-306-40615-2,8", "B2,banana,25,080442957X,30", "C3,cherry,5,no isbn,5"}, Filtered(0, Sub(x) x.CheckBox_Remove_Duplicates.Checked = True, f))
+        ' A blank key is a value like any other: a unique one is kept, a repeated one keeps its first row.
+        Assert.Equal({"A1,pear,1,x,1", "B2,,2,x,1"}, Filtered(1, Sub(x) x.CheckBox_Remove_Duplicates.Checked = True, f, {"A1,pear,1,x,1", "B2,,2,x,1", "C3,pear,3,x,1", "D4,,4,x,1"}))
+        Assert.Equal({"A1,pear,1,x,1", "B2,,2,x,1"}, Filtered(1, Sub(x) x.CheckBox_Remove_Duplicates.Checked = True, f, {"A1,pear,1,x,1", "B2,,2,x,1", "C3,pear,3,x,1"}))
 
         Filtered(0, Sub(x)
                         x.CheckBox_Remove_Duplicates.Checked = True

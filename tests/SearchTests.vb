@@ -173,6 +173,30 @@ Public Class SearchTests
     End Sub
 
     <Fact>
+    Public Sub Records_with_lines_before()
+        Dim p = UserFile("records3.txt", "l1" & vbCrLf & "l2" & vbCrLf & "a key" & vbCrLf & "b" & vbCrLf & "END" & vbCrLf)
+        Dim f = NewForm()
+        f.ComboBox_File_To_Search.Text = p
+        ' Only an end marker: the record starts at the found line, and the line before it comes once.
+        ' (Typing a marker sets the lines before to 0, so they are set after it.)
+        f.ComboBox_End_Of_Record.Text = "end"
+        f.NumericUpDown_Lines_Before.Value = 1
+        Search(f, "key")
+        Assert.Equal({p, "l2", "a key", "b", "END"}, Results(f))
+        ' A record that starts on the last line, with no line end after it, is that line.
+        Dim q = UserFile("records4.txt", "aa" & vbCrLf & "bb" & vbCrLf & "BEGIN key")
+        f.ComboBox_File_To_Search.Text = q
+        f.ComboBox_Start_Of_Record.Text = "begin"
+        f.NumericUpDown_Lines_Before.Value = 1
+        Search(f)
+        Assert.Equal({q, "bb", "BEGIN key"}, Results(f))
+        ' The line before a record that starts at a line start comes whole.
+        File.WriteAllText(q, "aa" & vbCrLf & "bb" & vbCrLf & "BEGIN" & vbCrLf & "key" & vbCrLf & "END" & vbCrLf)
+        Search(f)
+        Assert.Equal({q, "bb", "BEGIN", "key", "END"}, Results(f))
+    End Sub
+
+    <Fact>
     Public Sub Display_file_name_found_and_not_found()
         Dim p = UserFile("display.txt", Fruit)
         Dim list = UserFile("display.lst", "pear" & vbCrLf & "kiwi" & vbCrLf)
@@ -344,6 +368,18 @@ Public Class SearchTests
         Finally
             File.Delete(p)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub An_xml_file_on_one_line_is_split_at_its_closing_tags_while_another_program_reads_it()
+        Dim p = UserFile("oneline.xml", "<a>apple</a><a>pear</a>")
+        Dim f = NewForm()
+        f.CheckBox_Use_Original_File.Checked = True
+        Using reading As New FileStream(p, FileMode.Open, FileAccess.Read, FileShare.Read)
+            f.ComboBox_File_To_Search.Text = p
+            Search(f, "pear")
+        End Using
+        Assert.Equal({p, "<a>pear</a>"}, Results(f))
     End Sub
 
     <Fact>

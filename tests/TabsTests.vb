@@ -53,6 +53,16 @@ Public Class TabsTests
     End Sub
 
     <Fact>
+    Public Sub Pre_spaced_filter_takes_an_empty_file()
+        Dim f = NewForm()
+        f.CheckBox_Pre_Spaced.Checked = True
+        f.ComboBox_File_Name.Text = Path.Combine(NewFolder("prespaced"), "empty.txt")
+        File.WriteAllText(f.ComboBox_File_Name.Text, "")
+        Click(f.Button_Refresh_Listbox_Grid)
+        Assert.Equal({""}, File.ReadAllLines(SessionFile(f, "FilterResults.txt")))
+    End Sub
+
+    <Fact>
     Public Sub Save_to_file_writes_the_ticked_columns_with_the_header_and_quotes_then_Dequote_strips_them()
         Dim f = GridForm("save")
         Dim target = Path.Combine(WorkFolder, "save", "picked.csv")
@@ -87,6 +97,19 @@ Public Class TabsTests
         SetField(f, "gv_macro_play", True)
         Click(f.Button_Save)
         Assert.Equal("kept", File.ReadAllText(target))
+    End Sub
+
+    <Fact>
+    Public Sub Dequote_shows_a_write_failure_and_keeps_the_grid_on_its_source()
+        Dim f = GridForm("dqlocked")
+        Dim source = f.ComboBox_File_Name.Text
+        Dim shown As List(Of String)
+        Using locked As New FileStream(SessionFile(f, "FilterResults.txt"), FileMode.Create, FileAccess.Write, FileShare.None)
+            shown = Answering(DialogResult.OK, Sub() Click(f.Button_Dequote))
+        End Using
+        Assert.Single(shown, Function(x) x.StartsWith("Unable to De-quote: "))
+        Assert.Equal(source, f.ComboBox_File_Name.Text)
+        Assert.Equal("3       |pear    |7", Items(f.ListBox_Grid)(2))
     End Sub
 
     <Fact>
@@ -129,6 +152,12 @@ Public Class TabsTests
         f.ComboBox_Filter_End_Of_Record.Text = ""
         Click(f.Button_Filter_Convert_To_Columns)
         Assert.Equal({"""start""", """a""", """end""", """start""", """b""", """c""", """end"""}, File.ReadAllLines(SessionFile(f, "ColumnData.csv")))
+        ' An output file that cannot be opened, here as a folder has its name, ends the job normally.
+        f.ComboBox_File_Name.Text = data
+        File.Delete(SessionFile(f, "ColumnData.csv"))
+        Directory.CreateDirectory(SessionFile(f, "ColumnData.csv"))
+        Click(f.Button_Filter_Convert_To_Columns)
+        Assert.Equal(SessionFile(f, "ColumnData.csv"), f.ComboBox_File_Name.Text)
     End Sub
 
     <Fact>
@@ -300,6 +329,10 @@ Public Class TabsTests
         Click(f.Button_Trim_File_Name)
         Assert.Equal({"Renamed: ABCDEFG.txt    To: EFG.TXT"}, Renaming(f))
         Assert.Equal({"EFG.TXT", "abc.txt"}, Names(folder))
+        Write(folder, "ABCDEFGH", "c")
+        f.TextBox_Trim_File_Suffix_Types.Text = ""
+        Click(f.Button_Preview_Trim_File_Name)
+        Assert.Equal({"Rename: ABCDEFGH    To: FGH"}, Renaming(f))
     End Sub
 
     <Fact, Trait("Paths", "IoMap")>
