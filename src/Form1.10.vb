@@ -42,6 +42,7 @@ Partial Public Class Form1
         Dim v_line_end As String = ""
         Dim v_just_case As String
         Dim v_model_matcher As Boolean = False
+        Dim stream1 As Stream = Nothing
 
         v_found_count = 0
         v_page_number = 0
@@ -133,7 +134,7 @@ Partial Public Class Form1
                         v_memory_buff = 30000128
                         v_read_size = v_memory_buff
                         v_page_number = 0
-                        Dim stream1 As Stream = New FileStream(v_file_to_search, FileMode.Open, FileAccess.Read)
+                        stream1 = New FileStream(v_file_to_search, FileMode.Open, FileAccess.Read)
                         If CheckBox_SearchBackwards.Checked Then
                             ' Backwards starts with the last full chunk. For example, a size of
                             ' 200,000,000 gives a start of 169,999,872.
@@ -353,6 +354,8 @@ Partial Public Class Form1
 
                 Catch ex As Exception
                     ErrorLog("Search_File", ex.Message)
+                    ' A chunk that throws would otherwise leave the file open.
+                    If stream1 IsNot Nothing Then stream1.Close()
                 End Try
 
             End If

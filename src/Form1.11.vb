@@ -181,7 +181,14 @@ Partial Public Class Form1
         st_text_to_search = New IO.StreamReader(v_string_file_list)
 
         ' Opened in append mode, so results from every call add to the same Temp.txt.
-        sw_result_temp = New IO.StreamWriter("C:\FileFilter\" & gv_folder & "\Temp.txt", True)
+        Try
+            sw_result_temp = New IO.StreamWriter("C:\FileFilter\" & gv_folder & "\Temp.txt", True)
+        Catch
+            ' The Finally below does not run yet, so the streams opened above are closed here.
+            st_text_to_search.Close()
+            If CheckBox_Display_First_Match_All.Checked = True Then sw_display_First_Match_All.Close()
+            Throw
+        End Try
 
         Try
             'lp-39 Case Sensitivity.
@@ -1043,12 +1050,13 @@ Partial Public Class Form1
 
                             ' A forward search resumes just past the end of the last line used. A
                             ' backward search resumes one before the start of the line used (which
-                            ' TrimString leaves 1-based), and ends once that is before the text.
+                            ' TrimString leaves 1-based), and ends once that reaches the start of
+                            ' the text, where nothing before the line used is left.
                             If v_backwards = False Then
                                 v_int_position_new_search = v_int_match_field_position + 1
                             Else
                                 v_int_position_new_search = v_int_original_match_position - 2
-                                If v_int_position_new_search < 0 Then
+                                If v_int_position_new_search <= 0 Then
                                     v_int_position_new_search = 0
                                     v_bln_found = False
                                 End If

@@ -699,6 +699,7 @@ Partial Public Class Form1
         Dim v_resultline As String
 
         v_resultline = Replace(v_read_line, v_char, "¬")
+        v_read_line = v_resultline
         v_split_char = "¬"
 
     End Sub

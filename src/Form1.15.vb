@@ -749,6 +749,7 @@ Partial Public Class Form1
             End If
             ListBox_Rename_Files.Items.Add("Directory: " + v_directory_name)
             ' The end is tested before each line, so an empty lookup file gives no line to split.
+            Try
             Do Until aread_file.EndOfStream
                 in_file_name = ""
                 out_file_name = ""
@@ -805,7 +806,10 @@ Partial Public Class Form1
                 End If
                 Sleep()
             Loop
-            aread_file.Close()
+            Finally
+                ' The lookup file is closed also when a line fails.
+                aread_file.Close()
+            End Try
             ' The Rename button reappears only after a full pass. Dropping a new lookup file hides
             ' it again, so a preview comes before a real rename.
             Button_Rename_Files.Visible = True

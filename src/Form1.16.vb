@@ -144,9 +144,9 @@ Partial Public Class Form1
 
             Dim v_Directory_Name As String = TextBox_Directory_Name.Text
 
-            ' A wildcard suffix is refused. In that case nothing is listed or renamed, and the
-            ' action button is hidden.
-            If TextBox_Rename_To_File_Suffix_Types.Text.IndexOf("*.*") = -1 And Not TextBox_Rename_To_File_Suffix_Types.Text = "" Then
+            ' A wildcard suffix, or an empty one (now a lone dot), is refused. In that case
+            ' nothing is listed or renamed, and the action button is hidden.
+            If TextBox_Rename_To_File_Suffix_Types.Text.IndexOf("*.*") = -1 And Not TextBox_Rename_To_File_Suffix_Types.Text = "." Then
 
                 ListBox_Rename_Files.Items.Clear()
                 If Not Microsoft.VisualBasic.Right(v_Directory_Name, 1) = "\" Then

@@ -234,6 +234,7 @@ Partial Public Class Form1
         v_column_index = 0
         v_multi_delim = False
 
+        Try
         Do
             v_counter += 1
             v_file_backup_dir = Trim(sr.ReadLine())
@@ -300,7 +301,7 @@ Partial Public Class Form1
                 v_header_element_count = v_field_count
                 'Writes to each column in a row
                 For i = 0 To v_row_counter
-                    If v_multi_delim_used = True AndAlso i <= v_header_element_count Then
+                    If v_multi_delim_used = True AndAlso i <= v_header_row.Count - 1 Then
                         sw.Write(v_header_row(i))
                     End If
                     If i <= v_field_count Then
@@ -313,9 +314,10 @@ Partial Public Class Form1
 
             End If
         Loop Until sr.EndOfStream
-
-        sr.Close()
-        sw.Close()
+        Finally
+            sr.Close()
+            sw.Close()
+        End Try
         UseNewFile(v_filter_results)
 
         ' These resets run after every pivot, so the header and delimiter choices must be set

@@ -471,8 +471,9 @@ Partial Public Class Form1
             End If
         Finally
             ' Disposing the message also disposes its attachments, which releases the attached
-            ' files.
+            ' files; disposing the client closes its connection.
             message.Dispose()
+            smtp.Dispose()
         End Try
 
     End Sub
@@ -581,6 +582,7 @@ Partial Public Class Form1
         Try
             response = requestFileDetails.GetResponse()
             v_filesize = response.ContentLength
+            response.Close()
         Catch ex As Exception
             v_filesize = -1
         End Try
@@ -636,6 +638,7 @@ Partial Public Class Form1
         Try
             response = requestFileDetails.GetResponse()
             v_filedate = response.LastModified
+            response.Close()
         Catch ex As Exception
             v_filedate = -1
         End Try

@@ -269,7 +269,7 @@ Partial Public Class Form1
 
                             ret_ftp_file = m_outputfile.ReadLine
 
-                            FTPDownloadFile(v_FTP_User, v_FTP_Password, v_FTP_Server, ret_ftp_path, ret_ftp_file, ret_local_path)
+                            FTPDownloadFile(v_FTP_User, v_FTP_Password, v_FTP_Server, ret_ftp_path, ret_ftp_file, v_local_path)
                             FTP_Report(v_FTP_Server, v_FTP_User, v_FTP_Password, v_FTP_File, v_FTP_Minimum_file_size, v_FTP_Required_Associated_File, v_data_direction, v_Copy_FTP_File_To, v_actual_file_size, v_associated_file_exists, v_file_exists, v_LogFile)
 
                         Loop Until m_outputfile.EndOfStream
@@ -385,6 +385,7 @@ Partial Public Class Form1
                 Dim v_InputRecord As String
                 Dim v_InputElements() As String
 
+                Try
                 Do Until v_InputFile.EndOfStream
                     v_InputRecord = v_InputFile.ReadLine
 
@@ -394,8 +395,9 @@ Partial Public Class Form1
                     If v_InputElements.Count = 8 Then FTP_File_Check(v_InputElements(0), v_InputElements(1), v_InputElements(2), v_InputElements(3), v_InputElements(4), v_InputElements(5), v_InputElements(6), v_InputElements(7), v_LogFile)
 
                 Loop
-
-                v_InputFile.Close()
+                Finally
+                    v_InputFile.Close()
+                End Try
 
             End If
 

@@ -370,37 +370,40 @@ Partial Public Class Form1
         v_EmailSubject = "This is a test email from CyreRia"
         v_EmailBody = "This email was sent at " & DateTime.Now()
 
-        If TextBox_Settings_Email_To.Text <> "" Then
+        ' The message and client are disposed also when nothing is sent or sending fails.
+        Try
+            If TextBox_Settings_Email_To.Text <> "" Then
 
-            v_Email.From = New System.Net.Mail.MailAddress("filefilter@mail.example")
-            v_Email.To.Add(TextBox_Settings_Email_To.Text)
-            v_Email.Bcc.Add("filefilter@mail.example")
-            v_Email.Subject = v_EmailSubject
-            v_Email.Body = v_EmailBody
+                v_Email.From = New System.Net.Mail.MailAddress("filefilter@mail.example")
+                v_Email.To.Add(TextBox_Settings_Email_To.Text)
+                v_Email.Bcc.Add("filefilter@mail.example")
+                v_Email.Subject = v_EmailSubject
+                v_Email.Body = v_EmailBody
 
-            SMTP.UseDefaultCredentials = False
+                SMTP.UseDefaultCredentials = False
 
-            ' The combo text is converted to Boolean. Text other than True or False throws
-            ' InvalidCastException, and this handler does not catch it.
-            If ComboBox_Settings_Email_EnableSSL.Text = True Then
-                SMTP.EnableSsl = True
-            Else
-                SMTP.EnableSsl = False
+                ' The combo text is converted to Boolean. Text other than True or False throws
+                ' InvalidCastException, and this handler does not catch it.
+                If ComboBox_Settings_Email_EnableSSL.Text = True Then
+                    SMTP.EnableSsl = True
+                Else
+                    SMTP.EnableSsl = False
+                End If
+
+                SMTP.Credentials = New System.Net.NetworkCredential(TextBox_Settings_Email_UserName.Text, TextBox_Settings_Email_Password.Text)
+
+                ' A non-numeric port throws here before anything is sent.
+                SMTP.Port = CInt(TextBox_Settings_Email_PortNumber.Text)
+                SMTP.Host = TextBox_Settings_Email_SMTPHost.Text
+
+
+                SMTP.Send(v_Email)
+
             End If
-
-            SMTP.Credentials = New System.Net.NetworkCredential(TextBox_Settings_Email_UserName.Text, TextBox_Settings_Email_Password.Text)
-
-            ' A non-numeric port throws here before anything is sent.
-            SMTP.Port = CInt(TextBox_Settings_Email_PortNumber.Text)
-            SMTP.Host = TextBox_Settings_Email_SMTPHost.Text
-
-
-            SMTP.Send(v_Email)
-
+        Finally
             v_Email.Dispose()
             SMTP.Dispose()
-
-        End If
+        End Try
 
     End Sub
 
@@ -451,9 +454,9 @@ Partial Public Class Form1
             v_RegistryKey = Registry.CurrentUser.OpenSubKey("Software\BRIVOVIA\EM", True)
 
             If v_RegistryKey Is Nothing Then
-                ' The key returned by CreateSubKey is discarded, so the key is reopened with write
+                ' The key returned by CreateSubKey is closed, and the key is reopened with write
                 ' access.
-                Registry.CurrentUser.CreateSubKey("Software\BRIVOVIA\EM")
+                Registry.CurrentUser.CreateSubKey("Software\BRIVOVIA\EM").Close()
                 v_RegistryKey = Registry.CurrentUser.OpenSubKey("Software\BRIVOVIA\EM", True)
             End If
 

@@ -191,8 +191,8 @@ Partial Public Class Form1
                                     v_look_at_file = False
                                     Dim v_sr As New StreamReader(ComboBox_List_To_Find.Text)
                                     ' Stops at the first matching line, so <FOUND> shows that
-                                    ' entry.
-                                    Do
+                                    ' entry. An empty list file matches nothing.
+                                    Do Until v_look_at_file Or v_sr.EndOfStream
                                         v_found_item = v_sr.ReadLine.Trim
 
                                         If CheckBox_Case_Sensitive.Checked = False Then
@@ -204,7 +204,7 @@ Partial Public Class Form1
                                         If (v_check.IndexOf(v_check2) > -1) Then
                                             v_look_at_file = True
                                         End If
-                                    Loop Until v_look_at_file Or v_sr.EndOfStream
+                                    Loop
                                     v_sr.Close()
                                     v_sr.Dispose()
                                 End If
