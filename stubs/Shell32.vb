@@ -1,6 +1,6 @@
 ' Stand-in for the Windows shell's COM library Shell32, which this host lacks: only the members
-' that Form1.25.vb (Zip, UnZip) calls. A .zip file is a folder here as in the shell; the zip work
-' is done with System.IO.Compression.
+' that Form1.ZipAndConvertToColumns.vb (Zip, UnZip) calls. A .zip file is a folder here as in
+' the shell; the zip work is done with System.IO.Compression.
 Imports System.IO
 Imports System.IO.Compression
 

@@ -3,7 +3,7 @@ Imports VB = Microsoft.VisualBasic
 Imports System.IO
 
 '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-' Form1.vb contains the general purpose common procedures which can be run
+' Form1.General.vb contains the general purpose common procedures which can be run
 '   selected from various parts of the program and miscellaneous event procedures
 ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
