@@ -83,15 +83,15 @@ Partial Public Class Form1
                     ' at once and the wage lands on that same line at column 5.
                     StoreTargetDataSearch(ArrayLines, ListBox_Edit_CriteriaMatches.Items(v_MatchedItem), ">", "ILDC", 5, 14, "0", v_NewLaborWage, "")
 
-                    Dim v_NewRate As String
+                    Dim v_NewBudgetAmount As String
                     ' Same rounding without the rate. Example: hours 500000, crew 1000 gives 50*1
                     ' = 50, times 100 = 5000, leaving 495000. The Double becomes a String here,
                     ' not an Integer.
-                    v_NewRate = CDbl(v_TotalLaborHours) - (Int(CDbl(v_TotalLaborHours) / 10000 * (CDbl(v_Crew) / 1000) + 0.5) * 100)
+                    v_NewBudgetAmount = CDbl(v_TotalLaborHours) - (Int(CDbl(v_TotalLaborHours) / 10000 * (CDbl(v_Crew) / 1000) + 0.5) * 100)
                     ' This overwrites the ILDB field at column 49 that the equipment and labour
                     ' totals below read back as the budget amount, so this per-line pass must run
                     ' before those totals.
-                    StoreTargetDataSearch(ArrayLines, ListBox_Edit_CriteriaMatches.Items(v_MatchedItem), "<", "ILDB", 49, 14, "0", v_NewRate, "")
+                    StoreTargetDataSearch(ArrayLines, ListBox_Edit_CriteriaMatches.Items(v_MatchedItem), "<", "ILDB", 49, 14, "0", v_NewBudgetAmount, "")
 
                 Next
             End If
@@ -227,17 +227,17 @@ Partial Public Class Form1
             RichTextBox_Edit_Output.Text = RichTextBox_Edit_Output.Text & ArrayLines(ArrayIdx) & v_Changed
         Next
         Dim v_charToCheck As Char
-        Dim v_charFromRBuffy As Char
+        Dim v_charFromOutput As Char
         v_charToCheck = ""
-        v_charFromRBuffy = ""
+        v_charFromOutput = ""
         ' The comparison is positional: a write that changes a line's length shifts every later
         ' character, and all of them get highlighted.
         For ResultIdx As Integer = 1 To RichTextBox_Edit_Output.TextLength - 1
             RichTextBox_Edit_Source.Select(ResultIdx, 1)
             v_charToCheck = RichTextBox_Edit_Source.SelectedText()
             RichTextBox_Edit_Output.Select(ResultIdx, 1)
-            v_charFromRBuffy = RichTextBox_Edit_Output.SelectedText()
-            If v_charToCheck <> v_charFromRBuffy Then
+            v_charFromOutput = RichTextBox_Edit_Output.SelectedText()
+            If v_charToCheck <> v_charFromOutput Then
                 RichTextBox_Edit_Output.SelectionBackColor = Color.Red
                 RichTextBox_Edit_Output.SelectionColor = Color.White
 

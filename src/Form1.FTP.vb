@@ -143,19 +143,19 @@ Partial Public Class Form1
         Dim ret_local_path As String
         Dim ret_local_file As String
 
-        Dim v_FTE_tmp_file_path_elements() As String
+        Dim v_ftp_file_path_elements() As String
         Dim ret_ftp_path As String
         Dim ret_ftp_file As String
 
-        Dim v_FTE_tmp_association_file_path_elements() As String
+        Dim v_ftp_associated_file_path_elements() As String
         Dim ret_ftpA_path As String
         Dim ret_ftpA_file As String
         Dim v_local_path As String
         v_associated_file_exists = True
 
         ReDim v_initial_file_path_elements(2)
-        ReDim v_FTE_tmp_file_path_elements(2)
-        ReDim v_FTE_tmp_association_file_path_elements(2)
+        ReDim v_ftp_file_path_elements(2)
+        ReDim v_ftp_associated_file_path_elements(2)
 
         ' Default local folder, used when the copy-to path does not yield both leading elements.
         v_local_path = "C:\Temp\"
@@ -194,19 +194,19 @@ Partial Public Class Form1
         ' has edge slashes.
         v_FTP_File = FTPTidyRemotePathDetails(v_FTP_File)
 
-        v_FTE_tmp_file_path_elements = ReturnPathDetails(v_FTP_File)
+        v_ftp_file_path_elements = ReturnPathDetails(v_FTP_File)
 
-        ret_ftp_path = FTPTidyRemotePathDetails(v_FTE_tmp_file_path_elements(1))
-        ret_ftp_file = FTPTidyRemotePathDetails(v_FTE_tmp_file_path_elements(2))
+        ret_ftp_path = FTPTidyRemotePathDetails(v_ftp_file_path_elements(1))
+        ret_ftp_file = FTPTidyRemotePathDetails(v_ftp_file_path_elements(2))
 
 
         If v_FTP_Required_Associated_File <> "" Then
 
             v_FTP_Required_Associated_File = FTPTidyRemotePathDetails(v_FTP_Required_Associated_File)
-            v_FTE_tmp_association_file_path_elements = ReturnPathDetails(v_FTP_Required_Associated_File)
+            v_ftp_associated_file_path_elements = ReturnPathDetails(v_FTP_Required_Associated_File)
 
-            ret_ftpA_path = FTPTidyRemotePathDetails(v_FTE_tmp_association_file_path_elements(1))
-            ret_ftpA_file = FTPTidyRemotePathDetails(v_FTE_tmp_association_file_path_elements(2))
+            ret_ftpA_path = FTPTidyRemotePathDetails(v_ftp_associated_file_path_elements(1))
+            ret_ftpA_file = FTPTidyRemotePathDetails(v_ftp_associated_file_path_elements(2))
 
         End If
 

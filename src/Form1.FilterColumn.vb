@@ -438,7 +438,7 @@ Partial Public Class Form1
             Try
                 File.SetCreationTime(v_save_file, Date.Now)
                 File.Delete(v_save_file)
-                Sleep()
+                DoEvents()
 
             Catch ex As Exception
 
@@ -451,7 +451,7 @@ Partial Public Class Form1
         ' This runs even when there was no file to delete.
         GC.Collect()
 
-        Sleep()
+        DoEvents()
 
 
     End Sub
@@ -638,7 +638,7 @@ Partial Public Class Form1
                 If l_CC = 2000 Then
 
                     l_CC = 0
-                    Sleep()
+                    DoEvents()
 
                 End If
 
@@ -927,7 +927,7 @@ Partial Public Class Form1
                         l_row_number = l_row_number + 1
                         Label_Matches_Count_Filter.Text = l_row_number
 
-                        Sleep()
+                        DoEvents()
                         l_find_duplicates = l_row_number.ToString.PadLeft(7, "0")
                         ' For a duplicated row only the first of its group is kept. Rows that are
                         ' in no group are always kept.

@@ -425,7 +425,7 @@ Partial Public Class Form1
             ' another Refresh click, can run during the wait.
             Do
                 Application.DoEvents()
-                Sleep()
+                DoEvents()
                 Thread.Sleep(50)
             Loop Until gv_new_column_header = True
             GroupBox_New_Column_Header.Visible = False
@@ -473,11 +473,11 @@ Partial Public Class Form1
 
     Private Sub SearchingOn()
         TextBox_Searching.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub SearchingOff()
         TextBox_Searching.Visible = False
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub MatchesOn()
         Label_Matches_Count.Visible = True
@@ -493,46 +493,45 @@ Partial Public Class Form1
 
     Private Sub WorkingOn()
         TextBox_Working.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub WorkingOff()
         TextBox_Working.Visible = False
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub EmailWorkingOn()
         Button_Move_Email.Visible = False
         TextBox_Email_Working.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub EmailWorkingOff()
         TextBox_Email_Working.Visible = False
         Button_Move_Email.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
 
     Private Sub FTPWorkingOn()
         Button_FTP_Connect.Visible = False
         TextBox_FTP_Working.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub FTPWorkingOff()
         TextBox_FTP_Working.Visible = False
         Button_FTP_Connect.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub Working_RenamingOn()
         TextBox_Working_Renaming.Visible = True
-        Sleep()
+        DoEvents()
     End Sub
     Private Sub Working_RenamingOff()
         TextBox_Working_Renaming.Visible = False
-        Sleep()
+        DoEvents()
     End Sub
     ''' <summary>
-    ''' This does not pause. It runs Application.DoEvents so visibility changes paint before long
-    ''' work starts.
+    ''' Runs Application.DoEvents so visibility changes paint before long work starts.
     ''' </summary>
-    Private Sub Sleep()
+    Private Sub DoEvents()
         Application.DoEvents()
     End Sub
     Private Sub CheckBox_Remove_Duplicates_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox_Remove_Duplicates.CheckedChanged
@@ -804,7 +803,7 @@ Partial Public Class Form1
                     End Try
 
                 End If
-                Sleep()
+                DoEvents()
             Loop
             Finally
                 ' The lookup file is closed also when a line fails.

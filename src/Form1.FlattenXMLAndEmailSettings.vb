@@ -303,7 +303,7 @@ Partial Public Class Form1
                 v_StreamWriter_Destination.WriteLine("**FFRECEND**")
             End If
 
-            Sleep()
+            DoEvents()
 
         Loop Until v_StreamReader_Source.EndOfStream
 
@@ -604,10 +604,10 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Despite its name, this shows a file picker and returns the chosen path. It returns "" when
-    ''' the dialog is cancelled.
+    ''' Shows a file picker and returns the chosen path. It returns "" when the dialog is
+    ''' cancelled.
     ''' </summary>
-    Private Function FolderBrowser()
+    Private Function FileBrowser()
 
         Dim v_open_fic As New OpenFileDialog()
 
@@ -625,7 +625,7 @@ Partial Public Class Form1
         ' Two clicks within 500 ms count as a double-click. gv_LastMouseClick is shared by every
         ' combo box, so quick clicks on two different boxes also open the picker.
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_File_To_Search.Text = v_FileName
             End If
@@ -642,7 +642,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_List_To_Find.Text = v_FileName
             End If
@@ -657,7 +657,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_File_Name.Text = v_FileName
             End If
@@ -672,7 +672,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_Header_File.Text = v_FileName
             End If
@@ -684,7 +684,7 @@ Partial Public Class Form1
     Private Sub TextBox_Rename_File_To_Use_MouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox_Rename_File_To_Use.MouseDoubleClick
 
         Dim v_FileName As String
-        v_FileName = FolderBrowser()
+        v_FileName = FileBrowser()
         If v_FileName <> "" Then
             TextBox_Rename_File_To_Use.Text = v_FileName
         End If
@@ -695,7 +695,7 @@ Partial Public Class Form1
         Dim v_FileName As String
         Dim v_FileNameArray() As String
 
-        v_FileName = FolderBrowser()
+        v_FileName = FileBrowser()
 
         If v_FileName <> "" Then
             v_FileNameArray = ReturnPathDetails(v_FileName)
@@ -712,7 +712,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_Source_File.Text = v_FileName
             End If
@@ -726,7 +726,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_Required_Associated_File.Text = v_FileName
             End If
@@ -740,7 +740,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_Destination_File.Text = v_FileName
             End If
@@ -754,7 +754,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_Copy_FTP_File_To.Text = v_FileName
             End If
@@ -773,7 +773,7 @@ Partial Public Class Form1
             ' The picker is only offered when the button does not say Download, matching the
             ' comment above.
             If Button_FTP_Download_Upload.Text <> "Data direction = Download" Then
-                v_FileName = FolderBrowser()
+                v_FileName = FileBrowser()
                 If v_FileName <> "" Then
                     ComboBox_FTP_Required_Associated_File.Text = v_FileName
                 End If
@@ -788,7 +788,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_FTP_File_List.Text = v_FileName
             End If
@@ -802,7 +802,7 @@ Partial Public Class Form1
         Dim v_FileName As String
 
         If System.DateTime.Now.AddMilliseconds(-500) < gv_LastMouseClick Then
-            v_FileName = FolderBrowser()
+            v_FileName = FileBrowser()
             If v_FileName <> "" Then
                 ComboBox_FTP_Output_to_file.Text = v_FileName
             End If

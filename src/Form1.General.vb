@@ -456,11 +456,11 @@ Partial Public Class Form1 'Combined with the other listed components
             'Simple way of displaying how it is busy, and then counting the lines
             'It takes around half second to count a million lines
             Button_View_LinesActual.Visible = False
-            Call Sleep() 'without sleep and doevents the screen does not refresh before the line count has calculated
+            Call DoEvents() 'without sleep and doevents the screen does not refresh before the line count has calculated
             ' ReadLines streams the file, so the count does not hold the whole file in memory.
             ' This uses the raw combo text, not ReturnCorrectFileName.
             v_count_lines = IO.File.ReadLines(v_FiletoDisplay).Count 'Read the file and count the number of carriage returns
-            Call Sleep()
+            Call DoEvents()
             Button_View_LinesActual.Visible = True
 
         End If
@@ -536,7 +536,7 @@ Partial Public Class Form1 'Combined with the other listed components
 
             'Add the file name to the combobox
 
-            v_return = FolderBrowser() 'Used to return filename or directory
+            v_return = FileBrowser() 'Used to return filename or directory
 
             If v_return <> "" Then
                 ComboBox_View_FileToDisplay.Text = v_return
@@ -559,7 +559,7 @@ Partial Public Class Form1 'Combined with the other listed components
 
             'Add the file name to the combobox
 
-            v_return = FolderBrowser() 'Used to return filename or directory
+            v_return = FileBrowser() 'Used to return filename or directory
 
             If v_return <> "" Then
                 ComboBox_Edit_FileToSearch.Text = v_return

@@ -454,7 +454,7 @@ Partial Public Class Form1
                         If readStream.EndOfStream = True Then
                             v_checked_header = True
                         End If
-                        Call Sleep()
+                        Call DoEvents()
                     Loop Until v_checked_header = True
                     readStream.Close()
                     v_state = v_state + 1

@@ -302,25 +302,25 @@ Partial Public Class Form1
 
                                 Dim v_at_end As Boolean
                                 Dim v_file_count As Integer
-                                Dim v_space() As String
+                                Dim v_path_elements() As String
                                 Dim v_sr_data As StreamReader
                                 Dim v_file_name_in_line As String
-                                Dim v_f_total As String
+                                Dim v_word As String
 
                                 Dim v_info() As String
 
                                 Dim v_info2() As String
 
                                 Dim v_left As String
-                                Dim v_file_size_2 As Integer
+                                Dim v_text_start As Integer
 
                                 ' Each line of this file is one word to look for in the index.
                                 v_index_file = SearchListFile(False)
 
                                 v_at_end = False
 
-                                v_space = ReturnPathDetails(v_file.FullName)
-                                v_data_folder = v_space(0) + v_space(1)
+                                v_path_elements = ReturnPathDetails(v_file.FullName)
+                                v_data_folder = v_path_elements(0) + v_path_elements(1)
 
                                 'get number of files
                                 v_sr_index = New StreamReader(v_data_folder + "\" + "FileCount.txt")
@@ -342,7 +342,7 @@ Partial Public Class Form1
 
                                 ' The text read below starts after the first line, so matching
                                 ' starts at its offset 0.
-                                v_file_size_2 = 0
+                                v_text_start = 0
 
                                 Try
 
@@ -356,17 +356,17 @@ Partial Public Class Form1
 
                                     Do
                                         If CheckBox_Case_Sensitive.Checked = False Then
-                                            v_f_total = UCase(v_sr_index.ReadLine)
+                                            v_word = UCase(v_sr_index.ReadLine)
                                         Else
-                                            v_f_total = v_sr_index.ReadLine
+                                            v_word = v_sr_index.ReadLine
                                         End If
 
-                                        Dim v_item As Integer = v_file_size_2
+                                        Dim v_item As Integer = v_text_start
                                         Dim v_loc As Integer
                                         Dim v_cr As Integer
                                         v_at_end = False
                                         Do
-                                            v_loc = v_text.IndexOf(v_f_total, v_item)
+                                            v_loc = v_text.IndexOf(v_word, v_item)
 
                                             If v_loc > -1 Then
                                                 v_cr = v_text.IndexOf(ChrW(13), v_loc)
@@ -380,7 +380,7 @@ Partial Public Class Form1
                                                 ' Only an exact word before "|" at a line start
                                                 ' counts, so looking for CAT skips a "CATALOG|..."
                                                 ' and a "BOBCAT|..." line.
-                                                If v_f_total = v_info2(0) And (v_loc = 0 OrElse v_text.Chars(v_loc - 1) = ControlChars.Lf) Then
+                                                If v_word = v_info2(0) And (v_loc = 0 OrElse v_text.Chars(v_loc - 1) = ControlChars.Lf) Then
                                                     v_file_locn = CInt(v_info2(1))
                                                     ' Each entry starts with "|", so the split below
                                                     ' leaves an empty element 0 and the loop starts at
@@ -413,7 +413,7 @@ Partial Public Class Form1
                                             v_sw_index.Close()
                                             v_sw_index.Dispose()
 
-                                            Sleep()
+                                            DoEvents()
 
                                             'Transfer file search for lines that contain the word required
                                             v_data_file = v_data_folder + "\" + i.ToString.PadLeft(5, "0") + "." + v_file_name_in_line
@@ -477,7 +477,7 @@ Partial Public Class Form1
             ErrorLog("ListFiles", ex.Message)
         Finally
             ' Runs after every folder, whether it succeeded or failed.
-            Sleep()
+            DoEvents()
         End Try
     End Sub
 

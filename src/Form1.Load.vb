@@ -194,7 +194,7 @@ Partial Public Class Form1
             ' 2099999998 and always fit in an Integer. The loop draws again until the number is
             ' not already a folder under Searches.
             folder_value = rng.Next(1, 2099999999)
-            Sleep()     ' Cycle to keep processor light
+            DoEvents()     ' Cycle to keep processor light
         Loop Until Not IO.Directory.Exists("C:\FileFilter\Searches\" & folder_value.ToString)
 
         ' Pages are removed from the highest index down, so each lower index still points at the
@@ -326,7 +326,7 @@ Partial Public Class Form1
         ' in Form1_Load compares against it.
         SaveLastUsed()
 
-        Sleep()
+        DoEvents()
         GC.Collect()                                ' Release all memory resources just in case, and close all file handles
         If gv_Automated_Macro_Play = True Then
             System.Threading.Thread.Sleep(2000)
@@ -344,7 +344,7 @@ Partial Public Class Form1
             End Try
         End If
 
-        Sleep()
+        DoEvents()
         ' Environment.Exit ends the process even when FFExit is reached from the FormClosed
         ' handler or after an unattended macro.
         Environment.Exit(0)
@@ -356,10 +356,10 @@ Partial Public Class Form1
         ' GetDirectories needs C:\FileFilter\Searches to exist. Form1_Load creates it along with
         ' this run's folder.
         Dim di As New IO.DirectoryInfo("C:\FileFilter\Searches")
-        Dim aryFi As IO.DirectoryInfo() = di.GetDirectories()
+        Dim arySubfolders As IO.DirectoryInfo() = di.GetDirectories()
         Dim subfolder As IO.DirectoryInfo
 
-        For Each subfolder In aryFi
+        For Each subfolder In arySubfolders
             Dim a As TimeSpan = DateTime.Now - subfolder.LastAccessTime
 
             ' Only folders whose last access time is more than 48 hours old are removed. Folders
@@ -380,7 +380,7 @@ Partial Public Class Form1
 
         Next
 
-        aryFi = Nothing
+        arySubfolders = Nothing
 
     End Sub
 
@@ -572,17 +572,17 @@ Partial Public Class Form1
             Dim data() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
             ' Only elements 0, 1 and 2 of the returned array are used here. Element 3 is not read.
-            Dim myString() As String = ReturnPathDetails(data(0))
+            Dim v_path_elements() As String = ReturnPathDetails(data(0))
 
-            ' myString() Array format
+            ' v_path_elements() Array format
             '   Element 0   Path
             '   Element 1   File name does not exist
             '   Element 2   File name
             '   Element 3   Extension
 
-            TextBox_Split_A_File_Name.Text = myString(2)
+            TextBox_Split_A_File_Name.Text = v_path_elements(2)
             ' The directory box receives element 0 followed by element 1, joined as they stand.
-            TextBox_Directory_Name.Text = myString(0).ToString & myString(1).ToString
+            TextBox_Directory_Name.Text = v_path_elements(0).ToString & v_path_elements(1).ToString
 
 
         End If

@@ -491,7 +491,7 @@ Partial Public Class Form1
 
     Private Sub Save_Combobox(ByVal v_type As String, ByVal cb As ComboBox)
         'v_type = text in the .dat file, cb = combobox to be saved
-        Dim z_CloseFile As New System.IO.StreamWriter("C:\FileFilter\Data\Combobox.dat", True)
+        Dim z_SaveFile As New System.IO.StreamWriter("C:\FileFilter\Data\Combobox.dat", True)
         Dim z_FP_nbr As Short
         Dim z_max_nbr As Short = 50
         ' Indexes 0 to 50, so a combo box can hold at most 51 items before this throws.
@@ -513,14 +513,14 @@ Partial Public Class Form1
             For z_ctr As Integer = cb.Items.Count - 1 To 0 Step -1
                 'Remove any empty combos - clean up old file
                 If cb.Items(z_ctr) <> "" Then
-                    z_CloseFile.Write(v_type & "|" & cb.Items(z_ctr))
-                    z_CloseFile.WriteLine()
+                    z_SaveFile.Write(v_type & "|" & cb.Items(z_ctr))
+                    z_SaveFile.WriteLine()
                 End If
             Next
         End If
         ' A combo box with no items still opens and closes the file, which creates it if absent.
-        z_CloseFile.Close()
-        z_CloseFile.Dispose()
+        z_SaveFile.Close()
+        z_SaveFile.Dispose()
 
     End Sub
 
@@ -531,18 +531,18 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Save_ScratchPad_NotesRTB(ByVal v_tab As String, ByVal v_Title As TextBox, ByVal v_Text As RichTextBox)
         'v_tab required as "Output" / "Note1", "Note2",....
-        Dim z_CloseFile As New System.IO.StreamWriter("C:\FileFilter\Data\Text" & v_tab & ".dat", False)
+        Dim z_SaveFile As New System.IO.StreamWriter("C:\FileFilter\Data\Text" & v_tab & ".dat", False)
 
-        z_CloseFile.Write(v_Text.Text)
-        z_CloseFile.Close()
+        z_SaveFile.Write(v_Text.Text)
+        z_SaveFile.Close()
 
         If Microsoft.VisualBasic.Left(v_tab, 4) = "Note" Then
-            z_CloseFile = New System.IO.StreamWriter("C:\FileFilter\Data\Title" & v_tab & ".dat", False)
-            z_CloseFile.Write(v_Title.Text)
-            z_CloseFile.Close()
+            z_SaveFile = New System.IO.StreamWriter("C:\FileFilter\Data\Title" & v_tab & ".dat", False)
+            z_SaveFile.Write(v_Title.Text)
+            z_SaveFile.Close()
         End If
 
-        z_CloseFile.Dispose()
+        z_SaveFile.Dispose()
 
     End Sub
 

@@ -10,174 +10,174 @@ Partial Public Class Form1
     ''' "Log%-1%%DD%.txt" on the 5th of a month gives "Log04.txt".
     ''' </summary>
     Private Function ReturnCorrectFileName(ByVal vstr_file As String) As Object
-        Dim lint_day As Integer
+        Dim lint_offset As Integer
         Dim ldate_date As Date
-        Dim General_string_1 As String
-        Dim General_string_2 As String
-        Dim General_string_3 As String
+        Dim lstr_piece As String
+        Dim lstr_char As String
+        Dim lstr_token As String
         Dim newFileName As New StringBuilder
-        General_string_1 = ""
-        General_string_2 = ""
-        General_string_3 = ""
+        lstr_piece = ""
+        lstr_char = ""
+        lstr_token = ""
         Dim lint_cntr As Integer = 0
         Dim lint_length As Integer
-        lint_day = 0
+        lint_offset = 0
         ' The date is shifted in place, so an offset carries into every later token. For example,
         ' "%1%%dd%%MM%" gives tomorrow's month.
         ldate_date = Date.Now
         vstr_file = Trim(vstr_file)
         lint_length = Len(vstr_file)
         For lint_cntr = 1 To lint_length
-            General_string_1 = Mid(vstr_file, lint_cntr, 1)
+            lstr_piece = Mid(vstr_file, lint_cntr, 1)
 
 
             ' A name that is only "%" is kept as it is. Otherwise the percent signs are used up
             ' and never copied.
-            If General_string_1 = "%" And lint_length > 1 Then
-                General_string_1 = ""
-                General_string_2 = ""
-                General_string_3 = ""
+            If lstr_piece = "%" And lint_length > 1 Then
+                lstr_piece = ""
+                lstr_char = ""
+                lstr_token = ""
                 'find next %
                 If lint_cntr < lint_length Then
                     Do
                         lint_cntr = (lint_cntr + 1)
-                        General_string_2 = Mid(vstr_file, lint_cntr, 1)
-                        If General_string_2 <> "%" Then
-                            General_string_3 = General_string_3 + General_string_2
+                        lstr_char = Mid(vstr_file, lint_cntr, 1)
+                        If lstr_char <> "%" Then
+                            lstr_token = lstr_token + lstr_char
                         End If
-                    Loop Until General_string_2 = "%" Or lint_cntr = lint_length
+                    Loop Until lstr_char = "%" Or lint_cntr = lint_length
 
-                    If General_string_3 = "DD" Or General_string_3 = "dd" Then
-                        ldate_date = ldate_date.AddDays(lint_day)
-                        lint_day = 0
-                        If General_string_3 = "DD" Then
-                            General_string_1 = ldate_date.Day.ToString("00")
+                    If lstr_token = "DD" Or lstr_token = "dd" Then
+                        ldate_date = ldate_date.AddDays(lint_offset)
+                        lint_offset = 0
+                        If lstr_token = "DD" Then
+                            lstr_piece = ldate_date.Day.ToString("00")
                         End If
 
                     End If
 
-                    If General_string_3 = "D" Or General_string_3 = "d" Then
-                        ldate_date = ldate_date.AddDays(lint_day)
+                    If lstr_token = "D" Or lstr_token = "d" Then
+                        ldate_date = ldate_date.AddDays(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "D" Then
-                            General_string_1 = ldate_date.Day
+                        lint_offset = 0
+                        If lstr_token = "D" Then
+                            lstr_piece = ldate_date.Day
                         End If
                     End If
 
-                    If General_string_3 = "MM" Or General_string_3 = "mm" Then
-                        ldate_date = ldate_date.AddMonths(lint_day)
+                    If lstr_token = "MM" Or lstr_token = "mm" Then
+                        ldate_date = ldate_date.AddMonths(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "MM" Then
-                            General_string_1 = ldate_date.Month.ToString("00")
+                        lint_offset = 0
+                        If lstr_token = "MM" Then
+                            lstr_piece = ldate_date.Month.ToString("00")
                         End If
                     End If
 
-                    If General_string_3 = "M" Or General_string_3 = "m" Then
-                        ldate_date = ldate_date.AddMonths(lint_day)
+                    If lstr_token = "M" Or lstr_token = "m" Then
+                        ldate_date = ldate_date.AddMonths(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "M" Then
-                            General_string_1 = ldate_date.Month
+                        lint_offset = 0
+                        If lstr_token = "M" Then
+                            lstr_piece = ldate_date.Month
                         End If
                     End If
 
-                    If General_string_3 = "YY" Or General_string_3 = "yy" Then
-                        ldate_date = ldate_date.AddYears(lint_day)
+                    If lstr_token = "YY" Or lstr_token = "yy" Then
+                        ldate_date = ldate_date.AddYears(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "YY" Then
-                            General_string_1 = Microsoft.VisualBasic.Right(ldate_date.Year, 2)
+                        lint_offset = 0
+                        If lstr_token = "YY" Then
+                            lstr_piece = Microsoft.VisualBasic.Right(ldate_date.Year, 2)
                         End If
                     End If
 
-                    If General_string_3 = "YYYY" Or General_string_3 = "yyyy" Then
-                        ldate_date = ldate_date.AddYears(lint_day)
+                    If lstr_token = "YYYY" Or lstr_token = "yyyy" Then
+                        ldate_date = ldate_date.AddYears(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "YYYY" Then
-                            General_string_1 = ldate_date.Year
+                        lint_offset = 0
+                        If lstr_token = "YYYY" Then
+                            lstr_piece = ldate_date.Year
                         End If
                     End If
 
-                    If General_string_3 = "HH" Or General_string_3 = "hh" Then
-                        ldate_date = ldate_date.AddHours(lint_day)
+                    If lstr_token = "HH" Or lstr_token = "hh" Then
+                        ldate_date = ldate_date.AddHours(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "HH" Then
-                            General_string_1 = ldate_date.Hour.ToString("00")
+                        lint_offset = 0
+                        If lstr_token = "HH" Then
+                            lstr_piece = ldate_date.Hour.ToString("00")
                         End If
                     End If
 
-                    If General_string_3 = "H" Or General_string_3 = "h" Then
-                        ldate_date = ldate_date.AddHours(lint_day)
+                    If lstr_token = "H" Or lstr_token = "h" Then
+                        ldate_date = ldate_date.AddHours(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "H" Then
-                            General_string_1 = ldate_date.Hour
+                        lint_offset = 0
+                        If lstr_token = "H" Then
+                            lstr_piece = ldate_date.Hour
                         End If
                     End If
 
                     ' "MN" and "N" mean minutes, since "M" already means month.
-                    If General_string_3 = "MN" Or General_string_3 = "mn" Then
-                        ldate_date = ldate_date.AddMinutes(lint_day)
+                    If lstr_token = "MN" Or lstr_token = "mn" Then
+                        ldate_date = ldate_date.AddMinutes(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "MN" Then
-                            General_string_1 = ldate_date.Minute.ToString("00")
+                        lint_offset = 0
+                        If lstr_token = "MN" Then
+                            lstr_piece = ldate_date.Minute.ToString("00")
                         End If
                     End If
 
-                    If General_string_3 = "N" Or General_string_3 = "n" Then
-                        ldate_date = ldate_date.AddMinutes(lint_day)
+                    If lstr_token = "N" Or lstr_token = "n" Then
+                        ldate_date = ldate_date.AddMinutes(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "N" Then
-                            General_string_1 = ldate_date.Minute
+                        lint_offset = 0
+                        If lstr_token = "N" Then
+                            lstr_piece = ldate_date.Minute
                         End If
                     End If
 
-                    If General_string_3 = "SS" Or General_string_3 = "ss" Then
-                        ldate_date = ldate_date.AddSeconds(lint_day)
+                    If lstr_token = "SS" Or lstr_token = "ss" Then
+                        ldate_date = ldate_date.AddSeconds(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "SS" Then
-                            General_string_1 = ldate_date.Second.ToString("00")
+                        lint_offset = 0
+                        If lstr_token = "SS" Then
+                            lstr_piece = ldate_date.Second.ToString("00")
                         End If
                     End If
 
-                    If General_string_3 = "S" Or General_string_3 = "s" Then
-                        ldate_date = ldate_date.AddSeconds(lint_day)
+                    If lstr_token = "S" Or lstr_token = "s" Then
+                        ldate_date = ldate_date.AddSeconds(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "S" Then
-                            General_string_1 = ldate_date.Second
+                        lint_offset = 0
+                        If lstr_token = "S" Then
+                            lstr_piece = ldate_date.Second
                         End If
                     End If
 
-                    If General_string_3 = "DAY" Or General_string_3 = "day" Then
-                        ldate_date = ldate_date.AddDays(lint_day)
+                    If lstr_token = "DAY" Or lstr_token = "day" Then
+                        ldate_date = ldate_date.AddDays(lint_offset)
 
-                        lint_day = 0
-                        If General_string_3 = "DAY" Then
+                        lint_offset = 0
+                        If lstr_token = "DAY" Then
                             ' The weekday is written as its number, with Sunday as 0.
-                            General_string_1 = ldate_date.DayOfWeek
+                            lstr_piece = ldate_date.DayOfWeek
                         End If
                     End If
 
-                    If General_string_3 = "FF" Or General_string_3 = "ff" Then
+                    If lstr_token = "FF" Or lstr_token = "ff" Then
 
-                        General_string_1 = gv_folder
+                        lstr_piece = gv_folder
                     End If
 
                     Dim lint_textval As Decimal
-                    ' Any token that parses as a number becomes the offset. lint_day is an
+                    ' Any token that parses as a number becomes the offset. lint_offset is an
                     ' Integer, so a fractional token is rounded. The offset waits until a date
                     ' token uses it and resets it to 0. Unrecognised tokens insert nothing and
                     ' leave the offset pending.
-                    If Double.TryParse(General_string_3, lint_textval) = True Then
-                        lint_day = Microsoft.VisualBasic.Val(General_string_3)
+                    If Double.TryParse(lstr_token, lint_textval) = True Then
+                        lint_offset = Microsoft.VisualBasic.Val(lstr_token)
 
                     End If
 
@@ -186,7 +186,7 @@ Partial Public Class Form1
 
             End If
             ' For a placeholder this appends its value, or nothing.
-            newFileName.Append(General_string_1)
+            newFileName.Append(lstr_piece)
 
 
         Next lint_cntr
@@ -209,7 +209,7 @@ Partial Public Class Form1
         gv_macro_record = True
         Dim str_Macro As String = "C:\FileFilter\" & gv_folder & "\NewMacro.ffm"
         Call CheckForOldFile(str_Macro)
-        Call Sleep()
+        Call DoEvents()
 
         'ask user if search data is going to be the same each time
         gv_macro_use_saved_data = False

@@ -277,7 +277,7 @@ Partial Public Class Form1
                 ' there are lost.
                 If CheckBox_MoveEmail_Delete_Old_Directory.Checked Then
                     DirectoryDelete(v_file_new_path)
-                    Sleep()
+                    DoEvents()
                 End If
                 If v_move_file <> "" Then
                     ' A destination name containing * or ? is dropped, so each file keeps its own
@@ -321,7 +321,7 @@ Partial Public Class Form1
                             ErrorLog("Move_Email_Click", ex.Message)
                             v_email_file_list(2, v_i) = "N"
                         End Try
-                        Sleep()
+                        DoEvents()
                     End If
                 Next
             End If
@@ -677,10 +677,6 @@ Partial Public Class Form1
         Return v_file_found
     End Function
 
-    ''' <summary>
-    ''' Despite its name, FTP_trouble is True on success and False when the request or the transfer
-    ''' fails.
-    ''' </summary>
     Private Function FTPListDirectory(v_User As String, v_Password As String, v_FTP_Server As String, v_RemoteFolder As String, v_RemoteFile As String, v_ListDirectoryDetails As Boolean, v_OutputFile As String)
         Dim request1 As System.Net.FtpWebRequest
         Dim response As System.Net.FtpWebResponse
@@ -689,7 +685,7 @@ Partial Public Class Form1
         Dim requestDir As String
         Dim buffer(2047) As Byte
         Dim read As Integer
-        Dim FTP_trouble As Boolean = True
+        Dim ftp_ok As Boolean = True
         
         requestDir = ReturnRemoteFileName(v_FTP_Server, v_RemoteFolder, v_RemoteFile)
         request1 = System.Net.WebRequest.Create(requestDir)
@@ -725,17 +721,17 @@ Partial Public Class Form1
                         responseStream1.Close()
                     End Using
                 Catch er As Exception
-                    FTP_trouble = False
+                    ftp_ok = False
                 Finally
                     response1.Close()
                 End Try
             End Using
         Catch ex As Exception
-            FTP_trouble = False
+            ftp_ok = False
         End Try
 
         request1 = Nothing
-        Return FTP_trouble
+        Return ftp_ok
     End Function
 
     Private Function FTPDownloadFile(v_User As String, v_Password As String, v_FTP_Server As String, v_RemoteFolder As String, v_RemoteFile As String, v_LocalFolder As String)
@@ -748,7 +744,7 @@ Partial Public Class Form1
         Dim localFile As String
         Dim buffer(2047) As Byte
         Dim read As Integer
-        Dim ftp_trouble As Boolean = True
+        Dim ftp_ok As Boolean = True
         Dim message As String
 
         requestDir = ReturnRemoteFileName(v_FTP_Server, v_RemoteFolder, v_RemoteFile)
@@ -781,33 +777,33 @@ Partial Public Class Form1
                         responseStream1.Close()
                     End Using
                 Catch er As Exception
-                    ftp_trouble = False
+                    ftp_ok = False
                 Finally
                     response1.Close()
                 End Try
             End Using
         Catch ex As Exception
-            ftp_trouble = False
+            ftp_ok = False
         End Try
         
         request1 = Nothing
         ' Every download attempt is logged, whether it succeeds or fails. The return value is True
         ' only on success.
         message = vbNewLine & "** FAILED **"
-        If ftp_trouble Then
+        If ftp_ok Then
             message = vbNewLine & "** SUCCESSFUL **"
         End If
 
         FTPLog("Connect URL: " & v_FTP_Server & vbNewLine & "User: " & v_User & vbNewLine & "From FTP Folder: " & v_RemoteFolder & vbNewLine & "File Name: " & v_RemoteFile & vbNewLine & "To Local Folder: " & v_LocalFolder & "Download " & message & vbNewLine)
 
-        Return ftp_trouble
+        Return ftp_ok
 
     End Function
 
     Private Function FTPUploadFile(v_User As String, v_Password As String, v_FTP_Server As String, v_RemoteFolder As String, v_LocalFile As String, v_LocalFolder As String)
         Dim requestDir As String
         Dim localFile As String
-        Dim ftp_trouble AS Boolean = True
+        Dim ftp_ok AS Boolean = True
         Dim message As String
 
         ' The remote file gets the same name as the local file.
@@ -831,20 +827,20 @@ Partial Public Class Form1
                 outRequest.Close()
                 outRequest.Dispose()
             Catch ex As Exception
-                ftp_trouble = False
+                ftp_ok = False
             End Try
             request1 = Nothing
         Else
-            ftp_trouble = False
+            ftp_ok = False
         End If
 
         message = vbNewLine & "** FAILED **"
-        If ftp_trouble Then
+        If ftp_ok Then
             message = vbNewLine & "** SUCCESSFUL **"
         End If
 
         FTPLog("Connect URL: " & v_FTP_Server & vbNewLine & "User: " & v_User & vbNewLine & "From Local Folder: " & v_LocalFolder & vbNewLine & "File Name: " & v_LocalFile & vbNewLine & "To FTP Folder: " & v_RemoteFolder & "Upload " & message & vbNewLine)
-        Return ftp_trouble
+        Return ftp_ok
 
     End Function
 End Class

@@ -474,7 +474,7 @@ Partial Public Class Form1
                         If v_file_exists = True Then System.IO.File.Copy(v_filename, v_file_name_list, True)
 
                     End If
-                    Sleep()
+                    DoEvents()
                 Next
             Catch ex As Exception
                 ErrorLog("Copy_Files_To_Folder_Click", ex.Message)

@@ -53,7 +53,7 @@ Partial Public Class Form1
             File.Delete(v_Pathname)
         End If
 
-        Sleep()
+        DoEvents()
 
         If ListBox_Results.Items.Count > 0 Then
 
@@ -137,7 +137,7 @@ Partial Public Class Form1
         Dim v_DefaultSearchMandatory As Boolean
         Dim v_SearchType As String
         Dim v_DisplayPathname As String
-        Dim v_UpperPhrase As String
+        Dim v_holdupaddphrase As String
         Dim v_holduphrase As String
         Dim v_holduplistfile As String
         Dim v_holduphrase1 As String
@@ -212,8 +212,8 @@ Partial Public Class Form1
         v_holduphrase = ComboBox_List_To_Find.Text
         ComboBox_List_To_Find.Text = ReturnCorrectFileName(v_holduphrase)
 
-        v_UpperPhrase = ComboBox_Additional_Phrase.Text
-        ComboBox_Additional_Phrase.Text = ReturnCorrectFileName(v_UpperPhrase)
+        v_holdupaddphrase = ComboBox_Additional_Phrase.Text
+        ComboBox_Additional_Phrase.Text = ReturnCorrectFileName(v_holdupaddphrase)
 
         v_holduphrase1 = ComboBox_Additional_Phrase1.Text
         ComboBox_Additional_Phrase1.Text = ReturnCorrectFileName(v_holduphrase1)
@@ -268,15 +268,15 @@ Partial Public Class Form1
                 Call WildCardFolderList(ComboBox_File_To_Search.Text)
                 If ListBox_FolderList.Items.Count = 1 Then
                     Dim dir As New DirectoryInfo(ListBox_FolderList.Items(0))
-                    Dim dirs As FileInfo() = dir.GetFiles(v_Pathnames(2))
-                    If dirs.Count = 1 Then
-                        Dim dirs_1 As FileInfo
-                        For Each dirs_1 In dirs
-                            ComboBox_File_To_Search.Text = dirs_1.FullName
+                    Dim v_found_files As FileInfo() = dir.GetFiles(v_Pathnames(2))
+                    If v_found_files.Count = 1 Then
+                        Dim v_found_file As FileInfo
+                        For Each v_found_file In v_found_files
+                            ComboBox_File_To_Search.Text = v_found_file.FullName
                         Next
                         v_Pathnames = ReturnPathDetails(ComboBox_File_To_Search.Text)
                     End If
-                    dirs = Nothing
+                    v_found_files = Nothing
                     dir = Nothing
                 End If
             Else
@@ -420,7 +420,7 @@ Partial Public Class Form1
 
         ComboBox_File_To_Search.Text = v_holduplistfile
         ComboBox_List_To_Find.Text = v_holduphrase
-        ComboBox_Additional_Phrase.Text = v_UpperPhrase
+        ComboBox_Additional_Phrase.Text = v_holdupaddphrase
         ComboBox_Additional_Phrase1.Text = v_holduphrase1
         ComboBox_Start_Of_Record.Text = v_holdstartsearchdem
         ComboBox_End_Of_Record.Text = v_Holdendsearchdem

@@ -80,11 +80,11 @@ Partial Public Class Form1
                         v_location = SearchListFile(False)
                         Dim reader As New StreamReader(v_location)
                         Dim writer As New StreamWriter("C:\FileFilter\" & gv_folder & "\TempList.txt")
-                        Dim v_temp_v2 As String = ""
+                        Dim v_list_line As String = ""
                         Do
-                            v_temp_v2 = reader.ReadLine
-                            If v_temp_v2 >= v_line_start And v_temp_v2 <= v_line_end Then
-                                writer.WriteLine(v_temp_v2)
+                            v_list_line = reader.ReadLine
+                            If v_list_line >= v_line_start And v_list_line <= v_line_end Then
+                                writer.WriteLine(v_list_line)
                                 v_first_pass = True
                             End If
                         Loop Until reader.EndOfStream
@@ -96,7 +96,7 @@ Partial Public Class Form1
                         ErrorLog("Search_File 1", ex.Message)
                     End Try
                     CheckBox_Case_Sensitive.Checked = v_case_sensitive
-                    Sleep()
+                    DoEvents()
                 End If
             End If
             If v_first_pass Then
@@ -114,7 +114,7 @@ Partial Public Class Form1
                 v_searchnumber = Label_Matches_Count.Text
                 Label_Searching_File.Text = v_file_to_display
                 Label_Searching_File.Visible = True
-                Sleep()
+                DoEvents()
                 Try
                     If v_file_size > 150000000 Then
                         ' The Temp.txt of an earlier search goes first, as it is copied to Temp2.txt at 330.
@@ -162,7 +162,7 @@ Partial Public Class Form1
                             Label_Searching_For.Text = ("Loading file segment " & v_page_number & " of " & v_number_of_pages)
                             Label_Searching_For.Visible = True
                             v_first_time = True
-                            Sleep()
+                            DoEvents()
                             Refresh()
 
                             If CheckBox_SearchBackwards.Checked = False Then
@@ -241,7 +241,7 @@ Partial Public Class Form1
                             End If
                             If MyString1.Length >= v_memory_buff Or v_stopv4 Then
                                 XMLFileCheck(v_file_to_search, v_page)
-                                Sleep()
+                                DoEvents()
                                 Refresh()
                                 Search_File_Begin(v_file_to_search, v_file_to_display, v_info_to_display, v_directory_to_display, v_page, v_checker, v_model_matcher, v_end_str, v_line_start, v_line_end, v_read_size)
                                 ' This drops the references to the 30 MB chunk before the next one
@@ -537,7 +537,7 @@ Partial Public Class Form1
                             ' i_pos below its limit of 32767. Assigning Nothing sets it to 0.
                             If i_pos > 32000 Then .Write(OutputLine.ToString) : OutputLine.Length = 0 : i_pos = Nothing
                         Next
-                        Sleep()
+                        DoEvents()
                         ' Setting j to i_max ends the block loop after this block.
                         If gv_stop Then j = i_max
                     Next

@@ -229,7 +229,7 @@ Partial Public Class Form1
                     ' outputs, and the once-only check, all read the term back from this label.
                     Label_Searching_For.Text = v_string_ucase_input_line
 
-                    Sleep()
+                    DoEvents()
 
                     If CheckBox_Case_Sensitive.Checked = False Then
                         v_string_ucase_input_line = UCase(v_string_ucase_input_line)
@@ -693,7 +693,7 @@ Partial Public Class Form1
 
                                         End If
 
-                                        Sleep()
+                                        DoEvents()
                                         v_bln_record_end_found = False
                                         Do
                                             If gv_stop = True Then
@@ -760,7 +760,7 @@ Partial Public Class Form1
                                                 v_bln_record_end_found = True
                                             End If
 
-                                            Sleep()
+                                            DoEvents()
 
                                         Loop Until v_bln_record_end_found = True
 
@@ -1091,7 +1091,7 @@ Partial Public Class Form1
 
                             'lp-65 Avoid change of message "File search in progress" to "File search has ended" while listbox still being populated.
                             'lp-86 Need multiprocessors to avoid listbox populating freeze.
-                            Sleep()
+                            DoEvents()
                         Loop While v_bln_found = True
 
                         If CheckBox_OneRecordPerLine.Checked = False Then
@@ -1112,7 +1112,7 @@ Partial Public Class Form1
 
                     End If
 
-                    Sleep()
+                    DoEvents()
 
                     If gv_stop = True Then v_bln_file_end = True
                     ' EndOfStream is checked after the line has been handled, so the last line of

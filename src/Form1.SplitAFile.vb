@@ -11,7 +11,7 @@ Partial Public Class Form1
 
         Label_FTP_Process.Text = v_message
         ' Refresh repaints the label straight away, so status text shows during long FTP work.
-        Sleep()
+        DoEvents()
         Me.Refresh()
 
     End Sub
@@ -418,14 +418,14 @@ Partial Public Class Form1
 
             ' Pause for 1 second to allow the OS to catch-up. Without this, folder creation sometimes fails
             System.Threading.Thread.Sleep(1000)
-            Sleep()
+            DoEvents()
 
             ' Create the new folder
             If System.IO.Directory.Exists(v_Start_Directory & v_File_Path) = False Then
                 System.IO.Directory.CreateDirectory(v_Start_Directory & v_File_Path)
                 ' Pause for 1 second to allow the OS to catch-up. Without this, the file will fail to be found just below
                 System.Threading.Thread.Sleep(1000)
-                Sleep()
+                DoEvents()
             End If
 
             ' Check the input file
@@ -485,7 +485,7 @@ Partial Public Class Form1
                 ' Just delete the file just to make sure it does not exist
                 If System.IO.File.Exists(v_New_File) = True Then
                     System.IO.File.Delete(v_New_File)
-                    Sleep()
+                    DoEvents()
                 End If
 
                 v_sw = New StreamWriter(v_New_File)
@@ -659,7 +659,7 @@ Partial Public Class Form1
                         v_stop = True
                     End If
 
-                    Sleep()
+                    DoEvents()
 
                 Loop Until (v_Write_SplitFile = True Or v_stop = True)
 
@@ -686,7 +686,7 @@ Partial Public Class Form1
                         ' piece is removed before the copy.
                         If System.IO.File.Exists(v_New_File) = True Then
                             System.IO.File.Delete(v_New_File)
-                            Sleep()
+                            DoEvents()
                         End If
                         System.IO.File.Copy(v_File_To_Open, v_New_File)
                     End If
@@ -702,7 +702,7 @@ Partial Public Class Form1
                         ' Double check that the file already does not exist, and if it does delete it
                         If System.IO.File.Exists(v_End_Record_File) = True Then
                             System.IO.File.Delete(v_End_Record_File)
-                            Sleep()
+                            DoEvents()
                         End If
 
                         ' Now change the file name and keep the new name for the remaining part of the loop here
@@ -743,7 +743,7 @@ Partial Public Class Form1
                 v_sw_Index.Close()
                 ' Let's create a new file for the number of files
                 System.Threading.Thread.Sleep(1000)
-                Sleep()
+                DoEvents()
 
                 ' FileCount.txt holds the total number of pieces written.
                 v_sw_Index = New StreamWriter(v_Start_Directory & v_File_Path & "\FileCount.txt")

@@ -40,11 +40,11 @@ Partial Public Class Form1
 
             Try
 
-                ' The one-second pause and Sleep() run only when the folder had to be created.
+                ' The one-second pause and DoEvents() run only when the folder had to be created.
                 If System.IO.Directory.Exists(Destination_Folder) = False Then
                     System.IO.Directory.CreateDirectory(Destination_Folder)
                     System.Threading.Thread.Sleep(1000)
-                    Sleep()
+                    DoEvents()
                 End If
 
 
@@ -62,12 +62,12 @@ Partial Public Class Form1
                     ' an earlier run.
                     CheckForOldFile(destination_folder_with_file)
 
-                    Dim TheSpinCount As Int16
+                    Dim v_copy_options As Int16
 
                     If gv_Automated_Macro_Play = True Then
-                        TheSpinCount = 4
+                        v_copy_options = 4
                     Else
-                        TheSpinCount = 4
+                        v_copy_options = 4
                     End If
 
 
@@ -94,9 +94,9 @@ Partial Public Class Form1
                             ' folder's. There is no timeout, and the wait ends only when the
                             ' counts match.
                             System.Threading.Thread.Sleep(200)
-                            Sleep()
+                            DoEvents()
                         Loop
-                        Sleep()
+                        DoEvents()
 
                     ElseIf File.Exists(Source_File_Name) Then
 
@@ -114,9 +114,9 @@ Partial Public Class Form1
                             ' A single file is done once the archive holds exactly one item. It is
                             ' polled every 200 ms with no timeout.
                             System.Threading.Thread.Sleep(200)
-                            Sleep()
+                            DoEvents()
                         Loop
-                        Sleep()
+                        DoEvents()
 
                     End If
                 End If
@@ -185,20 +185,20 @@ Partial Public Class Form1
                 If System.IO.Directory.Exists(ToFolder) = False Then
                     System.IO.Directory.CreateDirectory(ToFolder)
                     System.Threading.Thread.Sleep(1000)
-                    Sleep()
+                    DoEvents()
                 End If
 
                 ' A missing archive is skipped without any log entry.
                 If File.Exists(v_FromFile) Then
 
-                    Dim TheSpinCount As Int16
+                    Dim v_copy_options As Int16
 
                     ' These are CopyHere option flags. 16 answers Yes to All on overwrite prompts,
                     ' and 20 adds 4, which hides the progress dialog, for automated playback.
                     If gv_Automated_Macro_Play = True Then
-                        TheSpinCount = 20
+                        v_copy_options = 20
                     Else
-                        TheSpinCount = 16
+                        v_copy_options = 16
                     End If
 
                     Dim oShell As Shell32.Shell = New Shell32.Shell
@@ -207,10 +207,10 @@ Partial Public Class Form1
 
                     Dim oShell2 As Shell32.Shell = New Shell32.Shell
                     ' Unlike Zip, there is no item-count wait after this copy, and only one
-                    ' Sleep() follows before returning.
-                    oShell2.NameSpace(v_ToFolder).CopyHere(srcFolder.Items, TheSpinCount)
+                    ' DoEvents() follows before returning.
+                    oShell2.NameSpace(v_ToFolder).CopyHere(srcFolder.Items, v_copy_options)
 
-                    Sleep()
+                    DoEvents()
                     UnZip = True
 
                 End If
@@ -562,7 +562,7 @@ Partial Public Class Form1
 
                         Label_Line_Number.Text = v_position_end_of_record
 
-                        Sleep()
+                        DoEvents()
                     Loop Until ts3.EndOfStream = True
                 Catch ex As Exception
                     ErrorLog("Filter_Convert_To_Columns_Click", ex.Message)
@@ -640,9 +640,9 @@ Partial Public Class Form1
                                             ' "Name|Smith|Jr" gives "Smith|Jr".
                                             v_available_columns_available = Strings.Right(theline, Len(theline) - Len(TheRecord_Label) - 1)
                                             v_duplicate_column = False
-                                            Dim nope As Boolean
+                                            Dim v_slot_found As Boolean
                                             Dim v_slot_offset As Short
-                                            nope = False
+                                            v_slot_found = False
 
                                             ' The value goes into the first empty slot at or after
                                             ' the label's first header column, and only while that
@@ -652,18 +652,18 @@ Partial Public Class Form1
                                                 If available_columns_array(column_name_index) = TheRecord_Label Then
 
                                                     v_slot_offset = 0
-                                                    nope = False
+                                                    v_slot_found = False
                                                     For index_slot = 0 To v_count_available_columns
                                                         If column_name_index + index_slot <= v_count_available_columns Then
                                                             If v_available_columns_name(column_name_index + index_slot) = "" Then
                                                                 v_slot_offset = index_slot
-                                                                nope = True
+                                                                v_slot_found = True
                                                                 Exit For
                                                             End If
                                                         End If
 
                                                     Next
-                                                    If nope = False Then
+                                                    If v_slot_found = False Then
                                                         Exit For
                                                     End If
                                                     If v_slot_offset < set_max_column_duplicates Then
@@ -712,7 +712,7 @@ Partial Public Class Form1
                         End If
                         v_write_line = False
 
-                        Sleep()
+                        DoEvents()
 
                     Loop Until ts3.EndOfStream = True
                 Catch ex As Exception
