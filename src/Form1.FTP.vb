@@ -258,9 +258,7 @@ Partial Public Class Form1
                     If File.Exists(v_path) Then
 
                         Dim m_outputfile As New StreamReader(v_path)
-                        Dim m_line As String
 
-                        m_line = ""
 
                         ' Each line read replaces ret_ftp_file, and one report is written per
                         ' downloaded file.
@@ -423,7 +421,6 @@ Partial Public Class Form1
 
             Dim m_outputfile As New StreamWriter(v_LogFile, True)
             Dim m_data As String
-            Dim m_found As String
 
             If CheckBox_FTP_Log_Connection_Transaction.Checked Then m_outputfile.WriteLine(TextBox_FTP_Single_Connection_Log.Text)
 
@@ -446,7 +443,7 @@ Partial Public Class Form1
 
                     v_m_File_SizeBytes = v_minimum_file_size.ToString & " Bytes"
                     ' Whole kilobytes by integer division: 1500 gives "1 Kb".
-                    v_m_File_SizeKb = Int(v_minimum_file_size \ 1024) & " Kb"
+                    v_m_File_SizeKb = v_minimum_file_size \ 1024 & " Kb"
 
                 Else
 
@@ -459,7 +456,7 @@ Partial Public Class Form1
                 If v_actual_file_size > 0 Then
 
                     v_a_File_SizeBytes = v_actual_file_size.ToString & " Bytes"
-                    v_a_File_SizeKb = (Int(v_actual_file_size \ 1024)).ToString & " Kb"
+                    v_a_File_SizeKb = (v_actual_file_size \ 1024).ToString & " Kb"
 
                 Else
 
@@ -472,48 +469,22 @@ Partial Public Class Form1
                 ' any "(Not found)" suffix. <LocalPathAndFile> and <CopyTo> both receive the
                 ' copy-to path. The password is inserted as given.
                 m_data = TextBox_FTP_Message.Text
-                m_found = m_data.Replace("<RemotePathAndFile>", v_Folder_File)
-                m_data = m_found
-
-                m_found = m_data.Replace("<LocalPathAndFile>", v_Copy_FTP_File_To)
-                m_data = m_found
-
-                m_found = m_data.Replace("<User>", v_User)
-                m_data = m_found
-
-                m_found = m_data.Replace("<Password>", v_Password)
-                m_data = m_found
-
-                m_found = m_data.Replace("<FTPServer>", v_FTP_Server)
-                m_data = m_found
-
-                m_found = m_data.Replace("<Folder&File>", v_Folder_File)
-                m_data = m_found
-
-                m_found = m_data.Replace("<MinimumSizeBytes>", v_m_File_SizeBytes)
-                m_data = m_found
-
-                m_found = m_data.Replace("<MinimumSizeKb>", v_m_File_SizeKb)
-                m_data = m_found
-
-                m_found = m_data.Replace("<ActualFileSizeBytes>", v_a_File_SizeBytes)
-                m_data = m_found
-
-                m_found = m_data.Replace("<ActualFileSizeKb>", v_a_File_SizeKb)
-                m_data = m_found
-
-                m_found = m_data.Replace("<RequiredAssociatedFile>", v_FTP_Required_Associated_File)
-                m_data = m_found
-
-                m_found = m_data.Replace("<CopyTo>", v_Copy_FTP_File_To)
-                m_data = m_found
-
-                m_found = m_data.Replace("<Download/Upload>", v_FTP_Download_Upload)
-                m_data = m_found
+                m_data = m_data.Replace("<RemotePathAndFile>", v_Folder_File)
+                m_data = m_data.Replace("<LocalPathAndFile>", v_Copy_FTP_File_To)
+                m_data = m_data.Replace("<User>", v_User)
+                m_data = m_data.Replace("<Password>", v_Password)
+                m_data = m_data.Replace("<FTPServer>", v_FTP_Server)
+                m_data = m_data.Replace("<Folder&File>", v_Folder_File)
+                m_data = m_data.Replace("<MinimumSizeBytes>", v_m_File_SizeBytes)
+                m_data = m_data.Replace("<MinimumSizeKb>", v_m_File_SizeKb)
+                m_data = m_data.Replace("<ActualFileSizeBytes>", v_a_File_SizeBytes)
+                m_data = m_data.Replace("<ActualFileSizeKb>", v_a_File_SizeKb)
+                m_data = m_data.Replace("<RequiredAssociatedFile>", v_FTP_Required_Associated_File)
+                m_data = m_data.Replace("<CopyTo>", v_Copy_FTP_File_To)
+                m_data = m_data.Replace("<Download/Upload>", v_FTP_Download_Upload)
 
                 ' The filled template passes through the same name resolution as the file paths.
-                m_found = ReturnCorrectFileName(m_data)
-                m_data = m_found
+                m_data = ReturnCorrectFileName(m_data)
 
                 ' Write adds no newline, so the template supplies its own line breaks.
                 If m_data <> "" Then m_outputfile.Write(m_data)

@@ -22,7 +22,6 @@ Partial Public Class Form1
         Dim l_Save_File As StreamReader
         Dim l_Target_File, l_Header_File As StreamWriter
         Dim l_new_line As Text.StringBuilder          'new line of data 
-        Dim l_Cl As Integer
         Dim l_CC As Short                             'count of columns written on the line
         Dim l_Column_List(), l_C(), l_filter_name, l_split_char As String
         Dim l_C_col() As String                       'columns to write
@@ -46,7 +45,6 @@ Partial Public Class Form1
 
         Dim l_h As Integer
         Dim l_header_line As Decimal
-        l_Cl = 0
         l_new_line = New Text.StringBuilder
         l_Col_Headers = ""
         l_split_char = ""
@@ -562,7 +560,6 @@ Partial Public Class Form1
 
         Label_Matches_Count_Filter.Text = 0
 
-        Dim aux As New StringCollection()
         Dim l_columns_ticked As Boolean = True
         Dim l_dups_list As ArrayList = New ArrayList()
         Dim l_file_name As String = ""

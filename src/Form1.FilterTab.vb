@@ -376,7 +376,7 @@ Partial Public Class Form1
                     If numLines > 0 Then
                         sb.AppendLine()
                     End If
-                    sb.Append(str.ToString)
+                    sb.Append(str)
                     numLines += 1
                 Else
                     sb.AppendLine()

@@ -265,12 +265,10 @@ Partial Public Class Form1
             Loop
 
             Dim v_i As Integer
-            Dim v_Temp_String_2 As String
 
-            v_Temp_String_2 = lineOfData
             ' Record markers are matched against the line trimmed of leading spaces and
             ' upper-cased. A v_RecordStart holding lower-case letters can never match.
-            lineOfData = UCase(v_Temp_String_2.TrimStart(" "))
+            lineOfData = UCase(lineOfData.TrimStart(" "))
 
             If Strings.Left(lineOfData, v_RecordStartLen) = v_RecordStart Then
                 ' The first tag on a record-start line becomes the new record start. If several
@@ -545,7 +543,7 @@ Partial Public Class Form1
                     For v_loc = 1 To Len(v_pass2)
                         ' Even positions are the random fillers added on save. Only odd positions
                         ' carry the password, so "fXhY" gives "fh".
-                        If CDbl(v_loc / 2) = Int(v_loc / 2) Then
+                        If v_loc / 2 = Int(v_loc / 2) Then
                         Else
                             v_PassNew = v_PassNew & Mid(v_pass2, v_loc, 1)
                         End If
@@ -702,7 +700,7 @@ Partial Public Class Form1
             ' Elements 0 and 1 from ReturnPathDetails are joined into the directory box, and
             ' element 2 fills the file name box.
             TextBox_Split_A_File_Name.Text = v_FileNameArray(2)
-            TextBox_Directory_Name.Text = v_FileNameArray(0).ToString + v_FileNameArray(1).ToString
+            TextBox_Directory_Name.Text = v_FileNameArray(0) + v_FileNameArray(1)
         End If
 
     End Sub

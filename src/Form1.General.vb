@@ -644,7 +644,6 @@ Partial Public Class Form1 'Combined with the other listed components
         Dim v_str_prd As String
         Dim v_count_match As Int16
         Dim v_count_rows_exist As Int32
-        Dim v_count_rows_required As Int16
         Dim v_loop As Int32
         Dim v_len As Int16
         Dim v_max_len As Int16

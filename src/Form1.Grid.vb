@@ -127,7 +127,6 @@ Partial Public Class Form1
         Dim v_output_from_split() As String
         Dim v_read_line As String
         Dim v_count_split As Short
-        Dim v_startprint As Short
         Dim v_length_of_line As Short
         Dim v_count_filterchar As Integer
 
@@ -155,7 +154,6 @@ Partial Public Class Form1
                 Do
                     Dim l_stringbuilder As New StringBuilder
                     v_read_line = readStream.ReadLine
-                    v_startprint = 0
                     v_length_of_line = 1
                     For v_count_filterchar = 0 To v_output_from_split.Count - 1
                         v_read_length = v_length(v_count_filterchar)
@@ -696,10 +694,7 @@ Partial Public Class Form1
         v_split_char = v_new_char
     End Sub
     Private Sub ReplaceChar(ByRef v_read_line, ByVal v_char, ByRef v_split_char)
-        Dim v_resultline As String
-
-        v_resultline = Replace(v_read_line, v_char, "¬")
-        v_read_line = v_resultline
+        v_read_line = Replace(v_read_line, v_char, "¬")
         v_split_char = "¬"
 
     End Sub

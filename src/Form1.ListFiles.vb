@@ -290,7 +290,6 @@ Partial Public Class Form1
                                 'start - searching for phrase in files using a search index
                                 Dim v_file_size As Long = 0
                                 Dim v_file_locn As Integer
-                                Dim v_want As String = ""
                                 Dim v_data_folder As String
                                 Dim v_text As String = ""
 

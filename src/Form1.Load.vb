@@ -582,7 +582,7 @@ Partial Public Class Form1
 
             TextBox_Split_A_File_Name.Text = v_path_elements(2)
             ' The directory box receives element 0 followed by element 1, joined as they stand.
-            TextBox_Directory_Name.Text = v_path_elements(0).ToString & v_path_elements(1).ToString
+            TextBox_Directory_Name.Text = v_path_elements(0) & v_path_elements(1)
 
 
         End If

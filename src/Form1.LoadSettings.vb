@@ -7,7 +7,6 @@ Partial Public Class Form1
     Private Sub Load_Settings()
         Dim strLine As String
         Dim arrLine() As String
-        Dim Block_Option1 As Boolean = False
 
         If File.Exists("C:\FileFilter\Data\Combobox.dat") Then
 
@@ -196,7 +195,6 @@ Partial Public Class Form1
         Dim sw As StreamWriter 'Writing variable
         Dim v_row_counter As Int16
         Dim v_column_index As Short
-        Dim v_column_counter As Short
         Dim v_multi_delim As Boolean
         Dim v_header_row() As String
         Dim v_header_element_count As Integer
@@ -207,7 +205,6 @@ Partial Public Class Form1
         Dim arrline() As String
         Dim v_field_count As Integer
         Dim v_counter As Integer
-        Dim v_set_pad As String
         Dim v_file_backup_dir As String
         Dim v_multi_delim_used As Boolean = False
         Dim v_longest_record As Short = 0
@@ -262,8 +259,7 @@ Partial Public Class Form1
                     ' Every label is padded to the longest one and given a trailing |, so the
                     ' values line up in one column. For example, "ID" and "Name" become "ID  |"
                     ' and "Name|".
-                    v_set_pad = v_header_row(i).PadRight(v_longest_record)
-                    v_header_row(i) = v_set_pad
+                    v_header_row(i) = v_header_row(i).PadRight(v_longest_record)
                     v_header_row(i) += "|"
                 Next
                 ' Split always returns at least one element, so this flag is set whenever the

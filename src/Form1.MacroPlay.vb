@@ -414,13 +414,11 @@ Partial Public Class Form1
             ' File.OpenWrite does not truncate an existing file, so a shorter list would leave old
             ' bytes at the end unless the file is removed first.
             Dim z_filetext_StreamWriter As New StreamWriter(File.OpenWrite("C:\FileFilter\" & gv_folder & "\Clipboard.txt"))
-            Dim z_record As String
 
             ' The body runs before EndOfStream is tested, so empty clipboard text still writes one
             ' blank line.
             Do
-                z_record = Trim(z_filetext_StreamReader.ReadLine())
-                z_filetext_StreamWriter.WriteLine(z_record)
+                z_filetext_StreamWriter.WriteLine(Trim(z_filetext_StreamReader.ReadLine()))
             Loop Until z_filetext_StreamReader.EndOfStream
             z_filetext_StreamReader.Close()
             z_filetext_StreamReader.Dispose()

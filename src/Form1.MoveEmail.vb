@@ -22,15 +22,10 @@ Partial Public Class Form1
         Dim v_Send_Email As Boolean
         Dim v_move_file As String
         Dim v_append_line As String
-        Dim v_asdisk_flag As Boolean
-        Dim v_ASDISKCommand As String
         Dim v_PathArray(3) As String
-        Dim v_record_found As Boolean
         Dim v_email_size As Int32
         Dim v_file_move_success As Boolean
         Dim v_file As String
-        Dim With_Header As Boolean
-        Dim Add_Header As Boolean
         Dim v_file_name As String
         Dim v_last_modified_date As DateTime
         Dim v_list_length As Short
@@ -39,7 +34,6 @@ Partial Public Class Form1
         Dim v_email_attachment AS String = ""
         Dim v_minutes_since_last_modified as Int32
         Dim v_email_time_span as Int32
-        Dim v_FileInfo as System.IO.FileInfo
         ' Column 0 is never used; entries start at column 1. Row 0 holds the full path, row 1 "Y"
         ' when the file triggers the email and is attached, row 2 "Y" when it may be copied and
         ' deleted, row 3 the size in bytes, and row 4 the bare file name.
@@ -60,9 +54,7 @@ Partial Public Class Form1
 
         v_list_length = 0
         v_file_move_success = True
-        v_asdisk_flag = False
         v_append_line = ""
-        v_ASDISKCommand = ""
         v_email_file_exists = False
         v_email_attachment_exist = True
         v_email_count_flag = False
@@ -257,7 +249,6 @@ Partial Public Class Form1
                 End If
             End If
 
-            v_asdisk_flag = False
             v_file_new_path = ""
             v_file_new_extension = ""
             v_file_new = ""
@@ -359,9 +350,7 @@ Partial Public Class Form1
         Dim v_body As String = ""
         Dim v_file_list_2(1) as string
         Dim v_file_list_3(2) as string
-        Dim v_linecount as Int32
         Dim v_i as short
-        Dim v_j as short
         Dim v_list_array(20) as string
         Dim v_email_list as string
         Dim v_subject as string = ""
@@ -493,8 +482,6 @@ Partial Public Class Form1
         If System.IO.File.Exists(v_file_new)Then
             Dim sr As System.IO.StreamReader
 
-            Dim v_linecount as Int32
-            Dim v_i as short
             sr = New System.IO.StreamReader(v_file_new)
             Do
                 v_field_data = sr.ReadLine()
@@ -522,32 +509,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Function ParseEmailText(v_message as string, v_file_size as integer)
         Dim v_string as string
-        Dim v_string2 as string
 
         v_string = v_message
 
-        v_string2 = v_string.Replace("<SourceFile>", ReturnCorrectFileName(ComboBox_Source_File.Text))
-        v_string = v_string2
-        v_string2 = v_string.Replace("<RequiredAssociatedFile>", ReturnCorrectFileName(ComboBox_Required_Associated_File.Text))
-        v_string = v_string2
-        v_string2 = v_string.Replace("<MinimumSizeBytes>", Me.NumericUpDown_Minimum_Byte_Size.Value)
-        v_string = v_string2
+        v_string = v_string.Replace("<SourceFile>", ReturnCorrectFileName(ComboBox_Source_File.Text))
+        v_string = v_string.Replace("<RequiredAssociatedFile>", ReturnCorrectFileName(ComboBox_Required_Associated_File.Text))
+        v_string = v_string.Replace("<MinimumSizeBytes>", Me.NumericUpDown_Minimum_Byte_Size.Value)
         ' Kb uses integer division, so the value is rounded down. For example, 1536 bytes gives
         ' "1Kb".
-        v_string2 = v_string.Replace("<MinimumSizeKb>", Int(Convert.ToInt64(Me.NumericUpDown_Minimum_Byte_Size.Value) \ 1024) & "Kb")
-        v_string = v_string2
-        v_string2 = v_string.Replace("<FileOlderThanDays>", Me.NumericUpDown_Email_Days.Value)
-        v_string = v_string2
-        v_string2 = v_string.Replace("<FileOlderThanHours>", Me.NumericUpDown_Email_Hours.Value)
-        v_string = v_string2
-        v_string2 = v_string.Replace("<FileOlderThanMins>", Me.NumericUpDown_Email_Minutes.Value)
-        v_string = v_string2
-        v_string2 = v_string.Replace("<ActualFileSizeBytes>", v_file_size)
-        v_string = v_string2
-        v_string2 = v_string.Replace("<ActualFileSizeKb>", Int(v_file_size \ 1024) & "Kb")
-        v_string = v_string2
-        v_string2 = ReturnCorrectFileName(v_string)
-        v_string = v_string2
+        v_string = v_string.Replace("<MinimumSizeKb>", Convert.ToInt64(Me.NumericUpDown_Minimum_Byte_Size.Value) \ 1024 & "Kb")
+        v_string = v_string.Replace("<FileOlderThanDays>", Me.NumericUpDown_Email_Days.Value)
+        v_string = v_string.Replace("<FileOlderThanHours>", Me.NumericUpDown_Email_Hours.Value)
+        v_string = v_string.Replace("<FileOlderThanMins>", Me.NumericUpDown_Email_Minutes.Value)
+        v_string = v_string.Replace("<ActualFileSizeBytes>", v_file_size)
+        v_string = v_string.Replace("<ActualFileSizeKb>", v_file_size \ 1024 & "Kb")
+        v_string = ReturnCorrectFileName(v_string)
         Return v_string
 
     End Function
@@ -567,7 +543,6 @@ Partial Public Class Form1
         Dim response As System.Net.FtpWebResponse
         Dim requestDir As String
         Dim v_filesize As Int32
-        Dim v_field_data As String
         Dim v_FTPFileSizeLocation As String
         Dim v_file_found As Boolean = False
 
@@ -679,9 +654,6 @@ Partial Public Class Form1
 
     Private Function FTPListDirectory(v_User As String, v_Password As String, v_FTP_Server As String, v_RemoteFolder As String, v_RemoteFile As String, v_ListDirectoryDetails As Boolean, v_OutputFile As String)
         Dim request1 As System.Net.FtpWebRequest
-        Dim response As System.Net.FtpWebResponse
-        Dim responseStream As System.IO.Stream
-        Dim targetStream As System.IO.FileStream
         Dim requestDir As String
         Dim buffer(2047) As Byte
         Dim read As Integer
@@ -736,10 +708,6 @@ Partial Public Class Form1
 
     Private Function FTPDownloadFile(v_User As String, v_Password As String, v_FTP_Server As String, v_RemoteFolder As String, v_RemoteFile As String, v_LocalFolder As String)
         Dim request1 As System.Net.FtpWebRequest
-        Dim response As System.Net.FtpWebResponse
-        Dim responseStream As System.IO.Stream
-        Dim targetStream As System.IO.FileStream
-        Dim requestDir2 As String
         Dim requestDir As String
         Dim localFile As String
         Dim buffer(2047) As Byte

@@ -384,9 +384,7 @@ Partial Public Class Form1
         If Not v_load_file = "" Then
             v_load_file = ReturnCorrectFileName(v_load_file)
             If File.Exists(v_load_file) Then 'There is a file
-                Dim FILE_NAME As String = v_load_file
-
-                Dim objReader1 As New System.IO.StreamReader(FILE_NAME)
+                Dim objReader1 As New System.IO.StreamReader(v_load_file)
                 Delete_File(v_filetowriteto_path2)
                 Dim objWriter As New System.IO.StreamWriter(v_filetowriteto_path2)
 

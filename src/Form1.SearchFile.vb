@@ -22,10 +22,8 @@ Partial Public Class Form1
         Dim v_stopv4 As Boolean
         Dim v_searchnumber As Integer
         Dim v_found_count As Integer
-        Dim v_end_point As Integer
         Dim v_end_str As String
         Dim v_first_time As Boolean
-        Dim index As Integer
         Dim v_records_per_line As Boolean
         Dim v_one_rec_per_line As Boolean
         Dim v_memory_buff As Integer
@@ -444,7 +442,7 @@ Partial Public Class Form1
         Dim v_length As Long = GetFileSize(v_file_to_search)
         If v_length < v_Pos Then v_Pos = v_length
         stream0.Read(buffer2, 0, v_Pos)
-        Dim v_test As String = System.Text.Encoding.ASCII.GetString(buffer2).ToString
+        Dim v_test As String = System.Text.Encoding.ASCII.GetString(buffer2)
         If v_test.IndexOf(ControlChars.Cr) = -1 Then v_pretty = True
         stream0.Close() : stream0.Dispose()
         Return v_pretty

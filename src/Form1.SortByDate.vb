@@ -136,8 +136,7 @@ Partial Public Class Form1
         ' The "u" format is fixed width, yyyy-MM-dd HH:mm:ssZ, so comparing these strings as plain
         ' text orders them by date. It appends the Z without converting the time, so the order of
         ' the listed local times is unchanged.
-        Dim aValue As String = aDateValue.ToString("u")
-        Return aValue
+        Return aDateValue.ToString("u")
     End Function
 
     Private Sub DisplayPlusAndMinusButtons()

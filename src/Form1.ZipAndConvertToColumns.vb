@@ -62,14 +62,6 @@ Partial Public Class Form1
                     ' an earlier run.
                     CheckForOldFile(destination_folder_with_file)
 
-                    Dim v_copy_options As Int16
-
-                    If gv_Automated_Macro_Play = True Then
-                        v_copy_options = 4
-                    Else
-                        v_copy_options = 4
-                    End If
-
 
                     Dim oShell As Shell32.Shell = New Shell32.Shell
                     ' A folder source copies srcFolder.Items, the folder's contents, so they sit
@@ -245,7 +237,6 @@ Partial Public Class Form1
 
         Dim a_path_details() As String
 
-        Dim destination_path As String
         Dim Destination_File_Name As String
         Dim Source_File_Name As String
         Dim [continue] As Boolean
